@@ -1,0 +1,103 @@
+using System;
+using System.Runtime.InteropServices;
+
+namespace BRARERIX.Imaging
+{
+    /// <summary>
+    /// Represents a specific video format used for images captured
+    /// </summary>
+    public class FrameType
+    {
+        internal unsafe DShowLib.FrameTypeInfo* m_pInfo;
+
+        /// <summary>
+        /// Initialize a new instance of FrameType
+        /// </summary>
+        public unsafe FrameType()
+        {
+            m_pInfo = (DShowLib.FrameTypeInfo*)Marshal.AllocHGlobal(sizeof(DShowLib.FrameTypeInfo));
+            *m_pInfo = new DShowLib.FrameTypeInfo();
+        }
+
+        /// <summary>
+        /// Returns or sets the image buffer size in bytes
+        /// </summary>
+        public unsafe int BufferSize 
+        { 
+            get { return m_pInfo->dwBufferSize; } 
+            set { m_pInfo->dwBufferSize = value; }
+        }
+
+        /// <summary>
+        /// Returns or sets the image width in pixels
+        /// </summary>
+        public unsafe int Width    
+        { 
+            get { return m_pInfo->lWidth;       } 
+            set { m_pInfo->lWidth = value; }
+        }
+
+        /// <summary>
+        /// Returns or sets the image height in pixels
+        /// </summary>
+        public unsafe int Height   
+        { 
+            get { return m_pInfo->lHeight;      }
+            set { m_pInfo->lHeight = value; }
+        }
+
+        /// <summary>
+        /// Returns the image format as System.Guid
+        /// </summary>
+        public unsafe Guid Subtype 
+        { 
+            get
+            {
+                Guid res = Util.SystemGuidFromWinGUID(m_pInfo);
+                return res;
+            } 
+        }
+
+        /// <summary>
+        /// Returns the number of bits per pixel
+        /// </summary>
+        public unsafe int BitsPerPixel 
+        { 
+            get { return m_pInfo->getBitsPerPixel();  } 
+        }
+
+        /// <summary>
+        /// Returns the pixel buffer memory layout
+        /// </summary>
+        public unsafe bool IsBottomUp 
+        { 
+            get { return m_pInfo->isBottomUp(); } 
+        }
+
+        /// <summary>
+        /// Compares two FrameType instances.
+        /// </summary>
+        public static bool operator==(FrameType left, FrameType right)
+        {
+
+            if (Object.ReferenceEquals(left, right))    // reference equals
+                return true;        // !=(null, null) == false
+
+            if (!Object.ReferenceEquals(left, null) && !Object.ReferenceEquals(right, null))
+                return (left.Subtype == right.Subtype &&
+                       left.Width == right.Width &&
+                       left.Height == right.Height &&
+                       left.BufferSize == right.BufferSize);
+
+            return false;   // either left or right is null and other not
+        }
+
+        /// <summary>
+        /// Compare two FrameType instances.
+        /// </summary>
+        public static bool operator!=(FrameType left, FrameType right)
+        {
+            return !(left == right);
+        }
+    }
+}

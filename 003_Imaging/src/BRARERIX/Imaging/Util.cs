@@ -1,0 +1,6 @@
+namespace BRARERIX.Imaging
+{
+    class Util
+    {
+    }
+}

@@ -1,0 +1,218 @@
+using System;
+using System.Collections;
+using System.Runtime.InteropServices;
+using System.Threading;
+using BRARERIX.Imaging;
+
+internal unsafe partial class Module
+{
+    public static void CopyFrameTypesToArray(ArrayList pList, DShowLib.FrameTypeInfoArray* arr)
+    {
+        for (int i = 0; i < pList.Count; i++)
+        {
+            FrameType frameType = pList[i] as FrameType;
+            if (frameType != null)
+            {
+                qb((std.ab*)arr, frameType.m_pInfo);
+            }
+        }
+    }
+
+    public static void AdapterGetSupportedInputTypes(CFrameFilterAdapter* adapter, DShowLib.FrameTypeInfoArray* arr)
+    {
+        ArrayList types = new ArrayList();
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        ((FrameFilterImpl)handle.Target).GetSupportedInputTypes(types);
+        CopyFrameTypesToArray(types, arr);
+    }
+
+    [return: MarshalAs(UnmanagedType.U1)]
+    public static bool AdapterGetTransformOutputTypes(CFrameFilterAdapter* adapter, DShowLib.FrameTypeInfo* in_type, DShowLib.FrameTypeInfoArray* out_types)
+    {
+        ArrayList types = new ArrayList();
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        if (((FrameFilterImpl)handle.Target).GetTransformOutputTypes(new FrameType(in_type), types))
+        {
+            CopyFrameTypesToArray(types, out_types);
+            return true;
+        }
+        return false;
+    }
+
+    [return: MarshalAs(UnmanagedType.U1)]
+    public static bool AdapterTransform(CFrameFilterAdapter* adapter, DShowLib.IFrame* src, DShowLib.IFrame* dest)
+    {
+        FrameImpl srcFrame = new FrameImpl(src);
+        FrameImpl destFrame = new FrameImpl(dest);
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        bool result = ((FrameFilterImpl)handle.Target).Transform(srcFrame, destFrame);
+        srcFrame.invalidate();
+        destFrame.invalidate();
+        return result;
+    }
+
+    public static void AdapterNotifyStart(CFrameFilterAdapter* adapter, DShowLib.FrameTypeInfo* in_type, DShowLib.FrameTypeInfo* out_type)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        ((FrameFilterImpl)handle.Target).NotifyStart(new FrameType(in_type), new FrameType(out_type));
+    }
+
+    public static void AdapterNotifyStop(CFrameFilterAdapter* adapter)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        ((FrameFilterImpl)handle.Target).NotifyStop();
+    }
+
+    public static uint AdapterAddRef(CFrameFilterAdapter* adapter)
+    {
+        return (uint)InterlockedIncrement((int*)((byte*)adapter + 16));
+    }
+
+    [return: MarshalAs(UnmanagedType.U1)]
+    public static bool AdapterHasDialog(CFrameFilterAdapter* adapter)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        return ((FrameFilterImpl)handle.Target).HasDialog();
+    }
+
+    public static void AdapterGetFilterInfo(CFrameFilterAdapter* adapter, DShowLib.FilterInfo* pInfo)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        Type filterType = handle.Target.GetType();
+        object[] attributes = filterType.GetCustomAttributes(typeof(FilterInfoAttribute), false);
+        if (attributes.Length > 0)
+        {
+            Util.CopySystemStringToBuffer((attributes[0] as FilterInfoAttribute).Name, (ushort*)pInfo, 30u);
+        }
+        else
+        {
+            Util.CopySystemStringToBuffer(filterType.Name, (ushort*)pInfo, 30u);
+        }
+        Util.CopySystemStringToBuffer(filterType.Assembly.GetName().Name, (ushort*)((byte*)pInfo + 60), 260u);
+    }
+
+    public static void AdapterSetModule(CFrameFilterAdapter* adapter, ushort* module)
+    {
+    }
+
+    public static void AdapterLockParams(CFrameFilterAdapter* adapter)
+    {
+        GetLockTarget((bh*)((byte*)adapter + 8)).WaitOne();
+    }
+
+    public static void AdapterUnlockParams(CFrameFilterAdapter* adapter)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        ((Mutex)handle.Target).ReleaseMutex();
+    }
+
+    public static int AdapterSetDataParam(CFrameFilterAdapter* adapter, ushort* name, void* pData, uint length)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 4)));
+        FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
+        for (int i = 0; i < impl.m_DataParams.Count; i++)
+        {
+            FrameFilterImpl.DataParamInfo info = impl.m_DataParams[i] as FrameFilterImpl.DataParamInfo;
+            if (info.m_Name.Equals(new string((char*)name)))
+            {
+                byte[] data = new byte[(int)length];
+                data.Initialize();
+                for (uint j = 0; j < length; j++)
+                {
+                    data[j] = ((byte*)pData)[j];
+                }
+                info.m_setFunc(data);
+                return 0;
+            }
+        }
+        return 1;
+    }
+
+    public static int AdapterGetDataParamLength(CFrameFilterAdapter* adapter, ushort* name, uint* length)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 4)));
+        FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
+        for (int i = 0; i < impl.m_DataParams.Count; i++)
+        {
+            FrameFilterImpl.DataParamInfo info = impl.m_DataParams[i] as FrameFilterImpl.DataParamInfo;
+            if (info.m_Name.Equals(new string((char*)name)))
+            {
+                byte[] data = info.m_getFunc();
+                *length = (uint)data.Length;
+                return 0;
+            }
+        }
+        return 1;
+    }
+
+    public static int AdapterGetDataParam(CFrameFilterAdapter* adapter, ushort* name, void* pData, uint* length)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 4)));
+        FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
+        for (int i = 0; i < impl.m_DataParams.Count; i++)
+        {
+            FrameFilterImpl.DataParamInfo info = impl.m_DataParams[i] as FrameFilterImpl.DataParamInfo;
+            if (info.m_Name.Equals(new string((char*)name)))
+            {
+                byte[] data = info.m_getFunc();
+                if (*length >= (uint)data.Length)
+                {
+                    for (uint j = 0; j < (uint)data.Length; j++)
+                    {
+                        ((byte*)pData)[j] = data[j];
+                    }
+                    *length = (uint)data.Length;
+                    return 0;
+                }
+                return 3;
+            }
+        }
+        return 1;
+    }
+
+    public static bg* CreateImplRoot(bg* root, FrameFilterImpl impl)
+    {
+        GCHandle handle = GCHandle.Alloc(impl);
+        *(int*)root = GCHandle.ToIntPtr(handle).ToInt32();
+        return root;
+    }
+
+    public static void FreeImplRoot(bg* root)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)root));
+        handle.Free();
+        *(int*)root = 0;
+    }
+
+    public static FrameFilterImpl GetImplTarget(bg* root)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)root));
+        return (FrameFilterImpl)handle.Target;
+    }
+
+    public static bh* CreateLockRoot(bh* root, Mutex paramLock)
+    {
+        GCHandle handle = GCHandle.Alloc(paramLock);
+        *(int*)root = GCHandle.ToIntPtr(handle).ToInt32();
+        return root;
+    }
+
+    public static void FreeLockRoot(bh* root)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)root));
+        handle.Free();
+        *(int*)root = 0;
+    }
+
+    public static Mutex GetLock(bh* root)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)root));
+        return (Mutex)handle.Target;
+    }
+
+    public static Mutex GetLockTarget(bh* root)
+    {
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)root));
+        return (Mutex)handle.Target;
+    }
+}
