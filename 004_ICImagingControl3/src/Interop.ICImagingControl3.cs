@@ -136,6 +136,30 @@ namespace ICImagingControl3 {
         [System.Runtime.InteropServices.DispIdAttribute(-521)]
         public virtual extern void set_CompressorData(
                     [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object Data);
+        
+        [System.Runtime.InteropServices.DispIdAttribute(1)]
+        public virtual extern string Name {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(2)]
+        public virtual extern bool PropertyPageAvailable {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(3)]
+        public virtual extern int CompressorDataSize {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(-521)]
+        extern object IAviCompressor.CompressorData {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
@@ -153,6 +177,18 @@ namespace ICImagingControl3 {
         [System.Runtime.InteropServices.DispIdAttribute(2)]
         public virtual extern int FindIndex(
                     [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string DeviceName);
+        
+        [System.Runtime.InteropServices.DispIdAttribute(0)]
+        public virtual extern AviCompressor this[int Index] {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(1)]
+        public virtual extern int Count {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
@@ -183,6 +219,20 @@ namespace ICImagingControl3 {
         [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)(64)))]
         [System.Runtime.InteropServices.DispIdAttribute(2)]
         public virtual extern void Attach([System.Runtime.InteropServices.InAttribute()] System.IntPtr pAttachTarget);
+        
+        [System.Runtime.InteropServices.DispIdAttribute(0)]
+        public virtual extern BaseSinkTypes SinkType {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(1)]
+        public virtual extern bool SinkModeRunning {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            set;
+        }
     }
     
     public enum BaseSinkTypes {
@@ -190,6 +240,10 @@ namespace ICImagingControl3 {
         BASESINKTYPE_FRAMEHANDLERSINK = 1,
         
         BASESINKTYPE_MEDIASTREAMSINK = 2,
+        
+        BaseSinkTypeFrameHandler = 1,
+        
+        BaseSinkTypeMediaStream = 2,
     }
     
     public enum DeBayerModes {
@@ -221,6 +275,12 @@ namespace ICImagingControl3 {
         [System.Runtime.InteropServices.DispIdAttribute(-523)]
         public virtual extern bool GetSerialNumber(
                     [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] out string SerialNumber);
+        
+        [System.Runtime.InteropServices.DispIdAttribute(1)]
+        public virtual extern string Name {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
@@ -238,6 +298,18 @@ namespace ICImagingControl3 {
         [System.Runtime.InteropServices.DispIdAttribute(2)]
         public virtual extern int FindIndex(
                     [System.Runtime.InteropServices.InAttribute()] float ValueToFind);
+        
+        [System.Runtime.InteropServices.DispIdAttribute(0)]
+        public virtual extern float this[int Index] {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(1)]
+        public virtual extern int Count {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
@@ -255,6 +327,18 @@ namespace ICImagingControl3 {
         [System.Runtime.InteropServices.DispIdAttribute(2)]
         public virtual extern int FindIndex(
                     [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string DeviceName);
+        
+        [System.Runtime.InteropServices.DispIdAttribute(0)]
+        public virtual extern Device this[int Index] {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(1)]
+        public virtual extern int Count {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
     
     public enum ExternalTransportModes {
