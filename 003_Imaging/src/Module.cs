@@ -3,6 +3,7 @@ using System.Collections;
 using System.Runtime.InteropServices;
 using System.Threading;
 using BRARERIX.Imaging;
+using CFrameFilterAdapter = ctrl.CFrameFilterAdapter;
 
 internal unsafe partial class Module
 {

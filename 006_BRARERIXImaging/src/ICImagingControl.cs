@@ -133,7 +133,7 @@ namespace BRARERIX.Imaging
             {
                 get
                 {
-                    return new OverlayBitmap(m_IC.get_OverlayBitmapAtPath(p));
+                    return new OverlayBitmap(m_IC.get_OverlayBitmapAtPath((ICImagingControl3.PathPositions)p));
                 }
             }
         }
@@ -1740,7 +1740,7 @@ namespace BRARERIX.Imaging
             set {
                 try
                 {
-                    this.axICImagingControl1.ExternalTransportMode = value;
+                    this.axICImagingControl1.ExternalTransportMode = (ICImagingControl3.ExternalTransportModes)value;
                 }
                 catch (COMException ex)
                 {
@@ -1750,7 +1750,7 @@ namespace BRARERIX.Imaging
             get {
                 try
                 {
-                    return this.axICImagingControl1.ExternalTransportMode;
+                    return (ExternalTransportModes)this.axICImagingControl1.ExternalTransportMode;
                 }
                 catch (COMException ex)
                 {
@@ -1788,7 +1788,7 @@ namespace BRARERIX.Imaging
             set {
                 try
                 {
-                    this.axICImagingControl1.MemoryCurrentGrabberColorformat = value;
+                    this.axICImagingControl1.MemoryCurrentGrabberColorformat = (ICImagingControl3.ICImagingControlColorformats)value;
                 }
                 catch (COMException ex)
                 {
@@ -1797,7 +1797,7 @@ namespace BRARERIX.Imaging
             }
             get {
                 try {
-                    return this.axICImagingControl1.MemoryCurrentGrabberColorformat;
+                    return (ICImagingControlColorformats)this.axICImagingControl1.MemoryCurrentGrabberColorformat;
                 } catch (COMException ex) {
                     if (this.DesignMode)
                         return ICImagingControlColorformats.ICRGB24;
@@ -2408,13 +2408,13 @@ namespace BRARERIX.Imaging
         {
             get
             {
-                return this.axICImagingControl1.OverlayBitmapPosition;
+                return (PathPositions)this.axICImagingControl1.OverlayBitmapPosition;
             }
             set
             {
                 try
                 {
-                    this.axICImagingControl1.OverlayBitmapPosition = value;
+                    this.axICImagingControl1.OverlayBitmapPosition = (ICImagingControl3.PathPositions)value;
                 }
                 catch (COMException ex)
                 {
@@ -2457,10 +2457,10 @@ namespace BRARERIX.Imaging
         [Browsable(false)]
         public DeBayerStartPatterns DeBayerStartPattern {
             get {
-                return this.axICImagingControl1.DeBayerStartPattern;
+                return (DeBayerStartPatterns)this.axICImagingControl1.DeBayerStartPattern;
             }
             set {
-                this.axICImagingControl1.DeBayerStartPattern = value;
+                this.axICImagingControl1.DeBayerStartPattern = (ICImagingControl3.DeBayerStartPatterns)value;
             }
         }
 
@@ -2468,10 +2468,10 @@ namespace BRARERIX.Imaging
         [Browsable(false)]
         public DeBayerModes DeBayerMode {
             get {
-                return this.axICImagingControl1.DeBayerMode;
+                return (DeBayerModes)this.axICImagingControl1.DeBayerMode;
             }
             set {
-                this.axICImagingControl1.DeBayerMode = value;
+                this.axICImagingControl1.DeBayerMode = (ICImagingControl3.DeBayerModes)value;
             }
         }
 

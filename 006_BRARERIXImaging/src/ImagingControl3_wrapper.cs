@@ -238,7 +238,7 @@ namespace BRARERIX.Imaging{
 		}
 	}
 
-	internal class Util
+	internal partial class Util
 	{
 		internal static ICImagingControl3.FrameType ConvertFrameType(FrameType type)
 		{
@@ -919,7 +919,7 @@ namespace BRARERIX.Imaging{
 			}
 			set
 			{
-				stdole.StdFont stdfont = new stdole.StdFontClass();
+				stdole.StdFont stdfont = (stdole.StdFont)new stdole.StdFontClass();
 				stdfont.Bold = value.Bold;
 				stdfont.Charset	= (short)value.GdiCharSet;
 				stdfont.Italic = value.Italic;
@@ -993,7 +993,7 @@ namespace BRARERIX.Imaging{
 		///	 </summary>
 		public PathPositions PathPosition
 		{
-			get {return m_OverlayBitmap.PathPosition;}
+			get {return (PathPositions)m_OverlayBitmap.PathPosition;}
 		}
         
         ///	<summary>
@@ -1001,8 +1001,8 @@ namespace BRARERIX.Imaging{
         /// If Property "Texture Enables Overlay Color Conversion" is disabled, only eOVERLAY_COLORMODE_ARGB32 can be used.
         ///	 </summary>
         public OverlayColorModes ColorMode {
-          get { return m_OverlayBitmap.ColorMode; }
-          set { m_OverlayBitmap.ColorMode = value; }
+          get { return (OverlayColorModes)m_OverlayBitmap.ColorMode; }
+          set { m_OverlayBitmap.ColorMode = (ICImagingControl3.OverlayColorModes)value; }
         }
 	}
 }

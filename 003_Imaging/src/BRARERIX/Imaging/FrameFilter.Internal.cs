@@ -41,6 +41,16 @@ public class FilterInfoAttribute : System.Attribute
     {
         private unsafe ctrl.CFrameFilterAdapter* m_pAdapter;
 
+        public FrameFilterWrapper(FrameFilterImpl impl)
+        {
+            m_pAdapter = (ctrl.CFrameFilterAdapter*)System.Runtime.InteropServices.Marshal.AllocHGlobal(sizeof(ctrl.CFrameFilterAdapter));
+            *m_pAdapter = new ctrl.CFrameFilterAdapter();
+            Module.CreateImplRoot(&m_pAdapter->impl, impl);
+            System.Threading.Mutex paramLock = new System.Threading.Mutex();
+            impl.RegisterParamLock(paramLock);
+            Module.CreateLockRoot(&m_pAdapter->paramLock, paramLock);
+        }
+
         public int getPtr()
         {
             return (int)m_pAdapter;

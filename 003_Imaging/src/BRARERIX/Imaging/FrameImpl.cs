@@ -18,6 +18,37 @@ namespace BRARERIX.Imaging
         }
 
 
+        public override byte* Ptr
+        {
+            get { return m_pFrame->pBuffer; }
+        }
+
+        public override FrameType FrameType
+        {
+            get { return new FrameType(&m_pFrame->frameType); }
+        }
+
+        public override double SampleStartTime
+        {
+            get { return m_pFrame->sampleStartTime; }
+        }
+
+        public override double SampleEndTime
+        {
+            get { return m_pFrame->sampleEndTime; }
+        }
+
+        public override System.IntPtr GetIntPtr()
+        {
+            return new System.IntPtr(m_pFrame->pBuffer);
+        }
+
+        public override void CopyFrom(IFrame Src)
+        {
+            long length = System.Math.Min(Src.FrameType.BufferSize, m_pFrame->frameType.dwBufferSize);
+            System.Buffer.MemoryCopy(Src.Ptr, m_pFrame->pBuffer, length, length);
+        }
+
         /// <summary>
         /// Invalidate the IFrame object. It should not
         /// be deleted, because it does not own the C++

@@ -20,6 +20,41 @@ namespace BRARERIX.Imaging
         }
 
         /// <summary>
+        /// Initialize a new instance of FrameType with the given format, size and buffer size
+        /// </summary>
+        public unsafe FrameType(Guid subtype, int height, int width, int bufferSize) : this()
+        {
+            m_pInfo->subtype = subtype;
+            m_pInfo->lHeight = height;
+            m_pInfo->lWidth = width;
+            m_pInfo->dwBufferSize = bufferSize;
+        }
+
+        internal unsafe FrameType(DShowLib.FrameTypeInfo* info) : this()
+        {
+            *m_pInfo = *info;
+        }
+
+        /// <summary>
+        /// Returns the matching System.Drawing.Imaging.PixelFormat
+        /// </summary>
+        public System.Drawing.Imaging.PixelFormat PixelFormat
+        {
+            get
+            {
+                switch (BitsPerPixel)
+                {
+                    case 32: return System.Drawing.Imaging.PixelFormat.Format32bppRgb;
+                    case 24: return System.Drawing.Imaging.PixelFormat.Format24bppRgb;
+                    case 8: return System.Drawing.Imaging.PixelFormat.Format8bppIndexed;
+                }
+                if (Subtype == DShowLib.FrameTypeInfo.MEDIASUBTYPE_RGB565) return System.Drawing.Imaging.PixelFormat.Format16bppRgb565;
+                if (Subtype == DShowLib.FrameTypeInfo.MEDIASUBTYPE_RGB555) return System.Drawing.Imaging.PixelFormat.Format16bppRgb555;
+                return System.Drawing.Imaging.PixelFormat.Undefined;
+            }
+        }
+
+        /// <summary>
         /// Returns or sets the image buffer size in bytes
         /// </summary>
         public unsafe int BufferSize 
