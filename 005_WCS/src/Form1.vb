@@ -120,7 +120,7 @@ Public Class Form1
     Dim Registriert As Boolean
     Dim tlt As Boolean
 
-    Dim SprachText(100) As String ' Array für die Bedienungstexte
+    Dim SprachText() As String = Enumerable.Repeat("", 101).ToArray() ' Array für die Bedienungstexte ("" statt Nothing: AppendText(Nothing) wirft unter Mono)
     Dim ErrorSprachFile As Boolean = False
 
     Dim Timing As Integer = 400       ' Bildwiederholfrequenz TimeThread
@@ -260,7 +260,8 @@ Public Class Form1
             reg_WCS_Config.CreateSubKey("WCS")
             reg_WCS_Config = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\\\\WCS", True)
             reg_WCS_Config.SetValue("Breitengrad", "48° 07' 04""")
-            reg_WCS_Config.SetValue("ArcSecFaktor", 1.0)
+            reg_WCS_Config.SetValue("ArcSecFaktorX", 1.0)
+            reg_WCS_Config.SetValue("ArcSecFaktorY", 1.0)
             reg_WCS_Config.SetValue("InvertRA", 1)
             reg_WCS_Config.SetValue("InvertDEC", 1)
             reg_WCS_Config.SetValue("Timing", "450")
@@ -413,6 +414,7 @@ Public Class Form1
             Else
                 Bogenmaß = CDbl(koordinaten)
             End If
+            If sp1 > 0 And koordinaten.Trim().StartsWith("-") Then Bogenmaß = Grad - (Min / 60) ' südliche Werte: Minuten abziehen
 
         Catch ex As Exception
             MsgBox("Wrong Dataformat! -> " & koordinaten & vbNewLine & "use either gg° mm' ss"""", gg° mm,mm' or gg,dd", 16)
@@ -564,10 +566,10 @@ Public Class Form1
         End If
         Dim bmpScreen2 As New Bitmap(bmpScreen)
 
-        ' The scan covers Start..Start+40 on both axes, so starts beyond 600 or 440 would read
+        ' The scan covers Start..Start+40 on both axes, so starts beyond 599 or 439 would read
         ' past the 640x480 frame. Err_BildBereich latches: after one warning, analysis is skipped
         ' until Stop clears it.
-        If (Start_Y > 440 Or Start_Y < 0 Or Start_X > 600 Or Start_X < 0) And Err_BildBereich = False Then
+        If (Start_Y > 439 Or Start_Y < 0 Or Start_X > 599 Or Start_X < 0) And Err_BildBereich = False Then
             Err_BildBereich = True
             MsgBox(SprachText(18), 64)
         End If
@@ -1182,9 +1184,9 @@ Public Class Form1
 
             Case "PolhöheKorrektur"
                 Me.TextBox_Info.Text = SprachText(37)
-                If CInt(Korr_Mittelwert * InvertRA) > 0 Then
+                If CInt(Korr_Mittelwert * InvertDEC) > 0 Then
                     Me.TextBox_Info.AppendText(SprachText(38))
-                ElseIf CInt(Korr_Mittelwert * InvertRA) < 0 Then
+                ElseIf CInt(Korr_Mittelwert * InvertDEC) < 0 Then
                     Me.TextBox_Info.AppendText(SprachText(39))
                 End If
                 Dim Stellenzeiger As Short
@@ -1223,6 +1225,8 @@ Public Class Form1
     End Sub
 
     Private Sub MainForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        Static Beendet As Boolean ' Application.Exit löst Closing unter Mono erneut aus
+        If Beendet Then Exit Sub Else Beendet = True
         Application.Exit()
     End Sub
 
