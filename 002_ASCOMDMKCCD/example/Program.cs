@@ -15,7 +15,7 @@ namespace ClientExample
             {
                 Camera camera = new Camera();
                 camera.Connected = true;
-                Console.WriteLine("Camera: {0}, {1} x {2} pixels of {3} x {4} um",
+                Console.WriteLine("Camera: {0}, {1} x {2} pixels of {3:F2} x {4:F2} um",
                     camera.Description, camera.CameraXSize, camera.CameraYSize, camera.PixelSizeX, camera.PixelSizeY);
                 camera.NumX = camera.CameraXSize;
                 camera.NumY = camera.CameraYSize;

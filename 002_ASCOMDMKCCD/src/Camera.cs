@@ -716,6 +716,7 @@ namespace ASCOM.DMKCCD
             }
             doLog("StartExposure:: Start Exposure");
             startTime = System.DateTime.Now;
+            camExposing = true;
             t = new Thread(new ThreadStart(ThreadProc));
             t.Start();
             
