@@ -15,6 +15,9 @@ namespace AxICImagingControl3
         protected AxHost(string clsid)
         {
             this.clsid = new Guid(clsid);
+            // Registered as a setup registers an in-process COM server: the class's entry names its file.
+            using (Microsoft.Win32.RegistryKey key = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(@"CLSID\{" + clsid.ToUpperInvariant() + @"}\InprocServer32"))
+                key.SetValue("", typeof(StandInCamera.CameraControl).Assembly.Location.Replace('/', '\\'));
         }
 
         [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
