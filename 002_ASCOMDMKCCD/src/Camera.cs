@@ -333,11 +333,11 @@ namespace ASCOM.DMKCCD
 
                     // Make sure to call this method to initialise current device
                     icImagingControl1.ShowDeviceSettingsDialog();
-                    this.ReadDeviceDataFromXML(icImagingControl1.Device);
                     if (!icImagingControl1.DeviceValid)
                     {
                         return; // User didn't select any device
                     }
+                    this.ReadDeviceDataFromXML(icImagingControl1.Device);
                     icImagingControl1.LiveShowLastBuffer = false;
                     doLog("ColorFormat" + icImagingControl1.MemoryCurrentGrabberColorformat);
                     doLog("VideoFormat" + icImagingControl1.VideoFormat);

@@ -226,5 +226,24 @@ namespace Driver.Tests
                 ShownForm().Close();
             }
         }
+
+        [Fact]
+        public void Connect_WithoutCamera_StaysDisconnected()
+        {
+            string frames = Environment.GetEnvironmentVariable("STANDIN_CAMERA_FRAMES"), empty = Path.Combine(frames, "none");
+            Directory.CreateDirectory(empty);
+            Environment.SetEnvironmentVariable("STANDIN_CAMERA_FRAMES", empty);
+            try
+            {
+                Camera cam = new Camera();
+                cam.Connected = true;
+                Assert.False(cam.Connected);
+            }
+            finally
+            {
+                Environment.SetEnvironmentVariable("STANDIN_CAMERA_FRAMES", frames);
+                ShownForm().Close();
+            }
+        }
     }
 }
