@@ -1,5 +1,5 @@
 // Stand-in for System.Windows.Forms.AxHost (ActiveX hosting): Mono's AxHost cannot host controls and there is no COM,
-// so this host makes the stand-in camera control for its CLSID and connects the event sink to it.
+// so this host makes the stand-in camera control for its CLSID, connects the event sink to it and passes it the mouse.
 using System;
 using System.ComponentModel;
 using System.Runtime.InteropServices;
@@ -47,6 +47,33 @@ namespace AxICImagingControl3
             instance = new StandInCamera.CameraControl();
             AttachInterfaces();
             CreateSink();
+        }
+
+        protected override void OnMouseDown(MouseEventArgs e)
+        {
+            base.OnMouseDown(e);
+            PassMouse(e, (camera, button, shift, x, y) => camera.MouseDown(button, shift, x, y));
+        }
+
+        protected override void OnMouseUp(MouseEventArgs e)
+        {
+            base.OnMouseUp(e);
+            PassMouse(e, (camera, button, shift, x, y) => camera.MouseUp(button, shift, x, y));
+        }
+
+        protected override void OnMouseMove(MouseEventArgs e)
+        {
+            base.OnMouseMove(e);
+            PassMouse(e, (camera, button, shift, x, y) => camera.MouseMove(button, shift, x, y));
+        }
+
+        // Buttons as left 1, right 2, middle 4; keys as shift 1, control 2, alt 4.
+        private void PassMouse(MouseEventArgs e, Action<StandInCamera.CameraControl, int, int, short, short> pass)
+        {
+            int button = ((e.Button & MouseButtons.Left) != 0 ? 1 : 0) | ((e.Button & MouseButtons.Right) != 0 ? 2 : 0) | ((e.Button & MouseButtons.Middle) != 0 ? 4 : 0);
+            int shift = ((ModifierKeys & Keys.Shift) != 0 ? 1 : 0) | ((ModifierKeys & Keys.Control) != 0 ? 2 : 0) | ((ModifierKeys & Keys.Alt) != 0 ? 4 : 0);
+            if (instance is StandInCamera.CameraControl camera)
+                pass(camera, button, shift, (short)e.X, (short)e.Y);
         }
 
         public object GetOcx()

@@ -1,7 +1,8 @@
 // Stand-in for the camera, its driver and its COM control (CLSID e0110be7-ebf0-4612-b2f8-817194557141): serves the PNG
 // or BMP files in the folder named by STANDIN_CAMERA_FRAMES as frames, in name order, one per snap, staying on the last.
-// Its one device, "DMx 31AU03.AS", is there only while that folder holds images. Display, overlays, video recording and
-// frame filters have no host here: their settings are kept, their lists are empty.
+// Its one device, "DMx 31AU03.AS", is there only while that folder holds images; a snap that finds none loses it. The
+// device and sink overlays draw into the frames served; recording writes uncompressed AVI files. There is no display
+// and no filter graph: display settings are kept, frame filter objects only keep the adapter they are given.
 using System;
 using System.Collections.Generic;
 using System.Diagnostics;
@@ -29,6 +30,8 @@ namespace StandInCamera
         private ICImagingControlColorformats colorformat = ICImagingControlColorformats.ICY8;
         private readonly VcdItems vcd = new VcdItems();
         private readonly Stopwatch clock = Stopwatch.StartNew();
+        private readonly Dictionary<PathPositions, StandInOverlayBitmap> overlays = new Dictionary<PathPositions, StandInOverlayBitmap>();
+        private AviWriter avi;
 
         internal static COMException Error(string message, int hr = E_FAIL) => new COMException(message, hr);
 
@@ -49,6 +52,17 @@ namespace StandInCamera
         }
 
         public void Unadvise(int cookie) => sinks.Remove(cookie);
+
+        private void Raise(Action<_IICImagingControlEvents> e)
+        {
+            foreach (_IICImagingControlEvents sink in sinks.Values.ToArray())
+                e(sink);
+        }
+
+        // The host's mouse events, passed on.
+        public void MouseDown(int button, int shift, short x, short y) => Raise(s => s.MouseDown(button, shift, x, y));
+        public void MouseUp(int button, int shift, short x, short y) => Raise(s => s.MouseUp(button, shift, x, y));
+        public void MouseMove(int button, int shift, short x, short y) => Raise(s => s.MouseMove(button, shift, x, y));
 
         // Device
         public bool DeviceValid => ring != null;
@@ -79,6 +93,7 @@ namespace StandInCamera
 
         private void Close()
         {
+            AviStopCapture();
             LiveVideoRunning = false;
             if (ring != null)
                 retired.Add(ring); // the library may still hold pointers into it; freed on Dispose
@@ -220,22 +235,34 @@ namespace StandInCamera
 
         public void LiveStop() => LiveVideoRunning = false;
 
-        // Fills the next ring buffer with the next frame (the last one again when all were served) and reports it.
+        // Fills the next ring buffer with the next frame (the last one again when all were served), draws the device and
+        // sink overlays into it, records it and reports it.
         public void MemorySnapImage()
         {
             if (!DeviceValid)
                 throw Error("No device is open.");
+            if (FrameFiles().Length == 0)
+            {
+                Close();
+                Raise(s => s.DeviceLost());
+                throw Error("The device was lost.");
+            }
             StandInImageBuffer buf = ring.Next();
             double start = clock.Elapsed.TotalSeconds;
             buf.Fill(frames[nextFrame], colorformat, start, clock.Elapsed.TotalSeconds);
+            if (OverlayUpdateEventEnable)
+                Raise(s => s.OverlayUpdate(Overlay(OverlayBitmapPosition), buf.SampleStartTime, buf.SampleEndTime));
+            foreach (PathPositions path in new[] { PathPositions.PATHPOSITION_DEVICE, PathPositions.PATHPOSITION_SINK })
+                if (Overlay(path).Enable)
+                    buf.Draw(Overlay(path));
+            avi?.Add(buf);
             nextFrame = Math.Min(nextFrame + 1, frames.Length - 1);
             ring.Current = buf.Index;
             if (ReferenceTimeStart == 0)
                 ReferenceTimeStart = start;
             ReferenceTimeCurrent = start;
             DeviceCountOfFramesNotDropped++;
-            foreach (_IICImagingControlEvents sink in sinks.Values.ToArray())
-                sink.ImageAvailable(buf.Index);
+            Raise(s => s.ImageAvailable(buf.Index));
         }
 
         public void MemorySnapImageSequence(int imageCount)
@@ -328,19 +355,52 @@ namespace StandInCamera
         public void Refresh() { }
         public void DisplayImageBuffer(ImageBuffer imageBufferToDisplay) { }
         public void _SetDirty(int val) { }
-        public OverlayBitmap OverlayBitmap => throw Error("The stand-in camera draws no overlays.");
-        public OverlayBitmap get_OverlayBitmapAtPath(PathPositions overlayToFetch) => throw Error("The stand-in camera draws no overlays.");
+        public OverlayBitmap OverlayBitmap => Overlay(OverlayBitmapPosition);
+        public OverlayBitmap get_OverlayBitmapAtPath(PathPositions overlayToFetch) => Overlay(overlayToFetch);
 
-        // Video recording and frame filters: none installed.
+        // One overlay per path position, the size of the image.
+        private StandInOverlayBitmap Overlay(PathPositions path)
+        {
+            if (!overlays.TryGetValue(path, out StandInOverlayBitmap overlay))
+                overlays[path] = overlay = new StandInOverlayBitmap(path);
+            overlay.Fit(ImageWidth, ImageHeight);
+            return overlay;
+        }
+
+        // Video recording, from the current frame on. Frame filters: none installed; a program's own filter is kept.
         public AviCompressors AviCompressors => new AviCompressorList();
         public MediaStreamContainers MediaStreamContainers => new MediaStreamContainerList();
-        public void AviStartCapture(string filename, string compressor) => throw Error("The video compressor \"" + compressor + "\" is not installed.", E_INVALIDARG);
-        public void AviStopCapture() { }
+
+        public void AviStartCapture(string filename, string compressor)
+        {
+            if (compressor != UncompressedAviCompressor.CompressorName)
+                throw Error("The video compressor \"" + compressor + "\" is not installed.", E_INVALIDARG);
+            if (!DeviceValid)
+                throw Error("No device is open.");
+            AviStopCapture();
+            try
+            {
+                avi = new AviWriter(filename, width, height, ImageBitsPerPixel);
+            }
+            catch (Exception ex)
+            {
+                throw Error("The video file cannot be written: " + ex.Message);
+            }
+            if (ring.Current > 0)
+                avi.Add(ring.Items[ring.Current - 1]);
+        }
+
+        public void AviStopCapture()
+        {
+            avi?.Dispose();
+            avi = null;
+        }
+
         public string FrameFilterPath { set { } }
         public FrameFilterInfos FrameFilterInfos => new FrameFilterInfoList();
         public FrameFilters DeviceFrameFilters { get; } = new FrameFilterList();
         public FrameFilters DisplayFrameFilters { get; } = new FrameFilterList();
-        public FrameFilter FrameFilterCreate_(int filterPtr) => throw Error("No frame filter is installed.");
+        public FrameFilter FrameFilterCreate_(int filterPtr) => new StandInFrameFilter { Adapter = filterPtr };
         public FrameFilter FrameFilterCreateString(string filterName, string moduleName) => throw Error("The frame filter \"" + filterName + "\" is not installed.", E_INVALIDARG);
         public FrameFilter FrameFilterCreate(FrameFilterInfo info) => throw Error("No frame filter is installed.", E_INVALIDARG);
 

@@ -124,6 +124,31 @@ namespace StandInCamera
             SampleEndTime = end;
         }
 
+        // Puts the overlay's pixels that differ from its drop-out colour onto the frame.
+        internal void Draw(StandInOverlayBitmap overlay)
+        {
+            Bitmap bmp = overlay.Bitmap;
+            int dropOut = ColorTranslator.FromWin32(overlay.DropOutColor).ToArgb() & 0xFFFFFF;
+            BitmapData src = bmp.LockBits(new Rectangle(0, 0, bmp.Width, bmp.Height), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb);
+            Pixels.Write(data, PixelPerLine * Bytes, Bytes, BottomUp, PixelPerLine, Lines, (x, y) =>
+            {
+                int c = Pixels.Read(src.Scan0, src.Stride, 4, overlay.FlipVertical, src.Height, x, y);
+                return c != dropOut ? c : Pixels.Read(data, PixelPerLine * Bytes, Bytes, BottomUp, Lines, x, y);
+            });
+            bmp.UnlockBits(src);
+        }
+
+        // The frame as a bottom-up device independent bitmap, lines padded to 4 bytes.
+        internal byte[] Dib()
+        {
+            int stride = (PixelPerLine * Bytes + 3) & ~3;
+            byte[] dib = new byte[stride * Lines];
+            GCHandle pin = GCHandle.Alloc(dib, GCHandleType.Pinned);
+            Pixels.Write(pin.AddrOfPinnedObject(), stride, Bytes, true, PixelPerLine, Lines, (x, y) => Pixels.Read(data, PixelPerLine * Bytes, Bytes, BottomUp, Lines, x, y));
+            pin.Free();
+            return dib;
+        }
+
         internal Bitmap ToBitmap(ICImagingControlColorformats format)
         {
             int bits = Pixels.Bits(format);

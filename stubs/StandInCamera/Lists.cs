@@ -1,5 +1,5 @@
 // Stand-in for the camera control's lists (devices, video formats, norms, channels, compressors, frame rates, stream
-// containers, frame filters) and its default frame handler sink.
+// containers, frame filters), its frame filter objects and its default frame handler sink.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -64,7 +64,7 @@ namespace StandInCamera
 
     public class AviCompressorList : ItemList<AviCompressor>, AviCompressors
     {
-        public AviCompressorList() : base(new AviCompressor[0], c => c.Name) { }
+        public AviCompressorList() : base(new AviCompressor[] { new UncompressedAviCompressor() }, c => c.Name) { }
     }
 
     public class MediaStreamContainerList : ItemList<MediaStreamContainer>, MediaStreamContainers
@@ -85,6 +85,12 @@ namespace StandInCamera
 
     public class FrameFilterList : FrameFilters
     {
+    }
+
+    // A frame filter keeps the managed filter's adapter it was made for; there is no filter graph here to run it.
+    public class StandInFrameFilter : FrameFilter
+    {
+        public int Adapter { get; set; }
     }
 
     public class StandInFrameHandlerSink : FrameHandlerSink

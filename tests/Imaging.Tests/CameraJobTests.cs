@@ -1,8 +1,12 @@
 using System;
+using System.Collections;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Drawing.Imaging;
 using System.IO;
+using System.Reflection;
+using System.Text;
+using System.Windows.Forms;
 using BRARERIX.Imaging;
 using BRARERIX.Imaging.VCDHelpers;
 using Xunit;
@@ -273,6 +277,121 @@ namespace Imaging.Tests
             Assert.Equal(new[] { 0, 1, 0 }, indexes);
             Assert.Equal(new[] { 30, 60, 90 }, values);
             Assert.Equal(0, ic.ImageActiveBuffer.Index);
+        }
+
+        [Fact]
+        public void TheDeviceOverlayShowsInTheFramesWhileEnabledButNotItsDropOutColour()
+        {
+            Frame("a.png", (x, y) => Grey(10));
+            ICImagingControl ic = OpenCamera();
+            OverlayBitmap overlay = ic.OverlayBitmapAtPath[PathPositions.Device];
+            Assert.Equal(PathPositions.Device, overlay.PathPosition);
+            overlay.DropOutColor = Color.Magenta;
+            overlay.Fill(Color.Magenta);
+            overlay.DrawLine(Color.White, 0, 1, 7, 1);
+            overlay.Enable = true;
+            ic.MemorySnapImage();
+            Assert.Equal(new[] { 10, 255, 10 }, new int[] { ic.ImageActiveBuffer[3, 0], ic.ImageActiveBuffer[3, 1], ic.ImageActiveBuffer[3, 2] });
+
+            // the overlay of OverlayBitmapPosition is handed out before the frame is drawn on
+            ic.OverlayBitmapPosition = PathPositions.Device;
+            ic.OverlayUpdate += (sender, e) => e.overlay.DrawSolidRect(Color.White, 0, 2, 8, 3);
+            ic.MemorySnapImage();
+            Assert.Equal(255, ic.ImageActiveBuffer[3, 2]);
+            overlay.Enable = false;
+            ic.MemorySnapImage();
+            Assert.Equal(10, ic.ImageActiveBuffer[3, 1]);
+        }
+
+        [Fact]
+        public void RecordsTheSnappedFramesAsAnUncompressedAvi()
+        {
+            Frame("1.png", (x, y) => Grey(10));
+            Frame("2.png", (x, y) => Grey(20));
+            ICImagingControl ic = OpenCamera();
+            string file = Path.Combine(output, "video.avi");
+            Assert.Throws<ICException>(() => ic.AviStartCapture(file, "no such compressor"));
+            ic.AviStartCapture(file, Assert.Single(ic.AviCompressors));
+            ic.MemorySnapImageSequence(3);
+            ic.AviStopCapture();
+
+            byte[] avi = File.ReadAllBytes(file);
+            Func<int, string> id = at => Encoding.ASCII.GetString(avi, at, 4);
+            Func<int, int> dword = at => BitConverter.ToInt32(avi, at);
+            Assert.Equal(new[] { "RIFF", "AVI ", "hdrl", "avih", "strl", "strh", "vids", "strf" }, new[] { id(0), id(8), id(20), id(24), id(96), id(100), id(108), id(164) });
+            Assert.Equal(avi.Length - 8, dword(4));
+            Assert.Equal(new[] { 3, 8, 4, 3 }, new[] { dword(48), dword(64), dword(68), dword(140) }); // frames, width, height, stream length
+            Assert.Equal(new[] { 40, 8, 4, 8 << 16 | 1 }, new[] { dword(172), dword(176), dword(180), dword(184) }); // 8 bit, one plane
+            int movi = 172 + 40 + 1024;
+            Assert.Equal("movi", id(movi + 8));
+            for (int i = 0; i < 3; i++)
+            {
+                Assert.Equal("00db", id(movi + 12 + 40 * i));
+                Assert.Equal(32, dword(movi + 16 + 40 * i));
+                Assert.Equal(i == 0 ? 10 : 20, avi[movi + 20 + 40 * i]);
+            }
+            Assert.Equal("idx1", id(movi + 12 + 120));
+            Assert.Equal(48, dword(movi + 16 + 120));
+        }
+
+        [FilterInfo("Test filter")]
+        public class TestFilter : FrameFilterImpl
+        {
+            public override void GetSupportedInputTypes(ArrayList frameTypes) { }
+            public override bool GetTransformOutputTypes(FrameType inType, ArrayList outTypes) => false;
+            public override bool Transform(IFrame src, IFrame dest) => false;
+        }
+
+        private static string CreationName(FrameFilter filter) =>
+            ((FrameFilterInfo)typeof(FrameFilter).GetField("m_CreationInfo", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(filter)).Name;
+
+        [Fact]
+        public void CreatesTheProgramsFrameFiltersByInstanceAndByName()
+        {
+            // the filter is looked up in the program's assembly: this one runs as the program here
+            if (Assembly.GetEntryAssembly() == null)
+                AppDomain.CurrentDomain.ExecuteAssembly(typeof(Program).Assembly.Location);
+            ICImagingControl ic = Control();
+            Assert.Equal("Test filter", CreationName(ic.FrameFilterCreate(new TestFilter())));
+            Assert.Equal("Test filter", CreationName(ic.FrameFilterCreate("Test filter")));
+            Assert.Throws<System.Runtime.InteropServices.COMException>(() => ic.FrameFilterCreate("No such filter"));
+        }
+
+        [Fact]
+        public void LosesTheDeviceWhenItsFramesAreGone()
+        {
+            Frame("a.png", (x, y) => Grey(1));
+            ICImagingControl ic = OpenCamera();
+            int lost = 0;
+            ic.DeviceLost += (sender, e) => lost++;
+            ic.LiveStart();
+            ic.MemorySnapImage();
+            Directory.Delete(frames, true);
+            Assert.Throws<ICException>(() => ic.MemorySnapImage());
+            Assert.Equal(1, lost);
+            Assert.False(ic.DeviceValid);
+            Directory.CreateDirectory(frames);
+        }
+
+        [Fact]
+        public void AClickOnTheControlRaisesMouseDownAtItsPosition()
+        {
+            ICImagingControl ic = Control();
+            ICImagingControl.MouseEventArgs down = null;
+            ic.MouseDown += (sender, e) => down = e;
+            System.Windows.Forms.Control view = ic.Controls[0];
+            object[] click = { Message.Create(view.Handle, 0x201, (IntPtr)1, (IntPtr)(7 << 16 | 5)) }; // WM_LBUTTONDOWN at (5, 7)
+            typeof(System.Windows.Forms.Control).GetMethod("WndProc", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(view, click);
+            Assert.NotNull(down);
+            Assert.Equal(new object[] { MouseButtons.Left, 5, 7 }, new object[] { down.Button, down.x, down.y });
+        }
+    }
+
+    // The tests' program: the frame filter test runs it, so that this assembly is the entry assembly as a program's is.
+    public static class Program
+    {
+        public static void Main()
+        {
         }
     }
 }
