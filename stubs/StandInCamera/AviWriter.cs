@@ -83,7 +83,7 @@ namespace StandInCamera
 
         public void Add(StandInImageBuffer buf)
         {
-            byte[] dib = buf.Dib();
+            byte[] dib = buf.Dib(bits / 8);
             if (sizes.Count == 0)
                 firstStart = buf.SampleStartTime;
             lastStart = buf.SampleStartTime;

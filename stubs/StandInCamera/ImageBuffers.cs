@@ -138,13 +138,13 @@ namespace StandInCamera
             bmp.UnlockBits(src);
         }
 
-        // The frame as a bottom-up device independent bitmap, lines padded to 4 bytes.
-        internal byte[] Dib()
+        // The frame as a bottom-up device independent bitmap of 1, 3 or 4 bytes per pixel, lines padded to 4 bytes.
+        internal byte[] Dib(int bytes)
         {
-            int stride = (PixelPerLine * Bytes + 3) & ~3;
+            int stride = (PixelPerLine * bytes + 3) & ~3;
             byte[] dib = new byte[stride * Lines];
             GCHandle pin = GCHandle.Alloc(dib, GCHandleType.Pinned);
-            Pixels.Write(pin.AddrOfPinnedObject(), stride, Bytes, true, PixelPerLine, Lines, (x, y) => Pixels.Read(data, PixelPerLine * Bytes, Bytes, BottomUp, Lines, x, y));
+            Pixels.Write(pin.AddrOfPinnedObject(), stride, bytes, true, PixelPerLine, Lines, (x, y) => Pixels.Read(data, PixelPerLine * Bytes, Bytes, BottomUp, Lines, x, y));
             pin.Free();
             return dib;
         }
