@@ -50,15 +50,16 @@ namespace StandInCamera
             int frameSize = sizes.Count > 0 ? sizes[0] : 0, microSecPerFrame = 1000000;
             if (frames > 1 && lastStart > firstStart)
                 microSecPerFrame = (int)((lastStart - firstStart) * 1000000 / (frames - 1));
+            int strl = 4 + (8 + 56) + (8 + 40 + Palette), hdrl = 4 + (8 + 56) + (8 + strl);
             file.Seek(0, SeekOrigin.Begin);
-            Chunk("RIFF", 4 + (8 + 192 + Palette) + (8 + 4 + moviSize) + (8 + 16 * frames));
+            Chunk("RIFF", 4 + (8 + hdrl) + (8 + 4 + moviSize) + (8 + 16 * frames));
             Id("AVI ");
-            Chunk("LIST", 4 + 64 + 12 + 64 + 48 + Palette);
+            Chunk("LIST", hdrl);
             Id("hdrl");
             Chunk("avih", 56);
             foreach (int v in new[] { microSecPerFrame, (int)(frameSize * 1000000L / microSecPerFrame), 0, 0x10, frames, 0, 1, frameSize, width, height, 0, 0, 0, 0 })
                 file.Write(v);
-            Chunk("LIST", 4 + 64 + 48 + Palette);
+            Chunk("LIST", strl);
             Id("strl");
             Chunk("strh", 56);
             Id("vids");

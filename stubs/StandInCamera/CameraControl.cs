@@ -252,9 +252,9 @@ namespace StandInCamera
             buf.Fill(frames[nextFrame], colorformat, start, clock.Elapsed.TotalSeconds);
             if (OverlayUpdateEventEnable)
                 Raise(s => s.OverlayUpdate(Overlay(OverlayBitmapPosition), buf.SampleStartTime, buf.SampleEndTime));
-            foreach (PathPositions path in new[] { PathPositions.PATHPOSITION_DEVICE, PathPositions.PATHPOSITION_SINK })
-                if (Overlay(path).Enable)
-                    buf.Draw(Overlay(path));
+            foreach (StandInOverlayBitmap overlay in new[] { Overlay(PathPositions.PATHPOSITION_DEVICE), Overlay(PathPositions.PATHPOSITION_SINK) })
+                if (overlay.Enable)
+                    buf.Draw(overlay);
             avi?.Add(buf);
             nextFrame = Math.Min(nextFrame + 1, frames.Length - 1);
             ring.Current = buf.Index;

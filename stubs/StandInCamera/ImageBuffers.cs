@@ -103,6 +103,10 @@ namespace StandInCamera
         private int Bytes => Pixels.Bits(Format) / 8;
         private bool BottomUp => Format != ICImagingControlColorformats.ICY8;
 
+        // This buffer's pixels as 0xRRGGBB.
+        private int Pixel(int x, int y) => Pixels.Read(data, PixelPerLine * Bytes, Bytes, BottomUp, Lines, x, y);
+        private void SetPixels(Func<int, int, int> rgb) => Pixels.Write(data, PixelPerLine * Bytes, Bytes, BottomUp, PixelPerLine, Lines, rgb);
+
         // Copies the frame file into this buffer in the given colour format; pixels outside the file's frame are black.
         internal void Fill(string file, ICImagingControlColorformats format, double start, double end)
         {
@@ -112,7 +116,7 @@ namespace StandInCamera
                 try
                 {
                     Format = format;
-                    Pixels.Write(data, PixelPerLine * Bytes, Bytes, BottomUp, PixelPerLine, Lines, (x, y) =>
+                    SetPixels((x, y) =>
                         x < src.Width && y < src.Height ? Pixels.Read(src.Scan0, src.Stride, 4, false, src.Height, x, y) : 0);
                 }
                 finally
@@ -130,10 +134,10 @@ namespace StandInCamera
             Bitmap bmp = overlay.Bitmap;
             int dropOut = ColorTranslator.FromWin32(overlay.DropOutColor).ToArgb() & 0xFFFFFF;
             BitmapData src = bmp.LockBits(new Rectangle(0, 0, bmp.Width, bmp.Height), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb);
-            Pixels.Write(data, PixelPerLine * Bytes, Bytes, BottomUp, PixelPerLine, Lines, (x, y) =>
+            SetPixels((x, y) =>
             {
                 int c = Pixels.Read(src.Scan0, src.Stride, 4, overlay.FlipVertical, src.Height, x, y);
-                return c != dropOut ? c : Pixels.Read(data, PixelPerLine * Bytes, Bytes, BottomUp, Lines, x, y);
+                return c != dropOut ? c : Pixel(x, y);
             });
             bmp.UnlockBits(src);
         }
@@ -144,7 +148,7 @@ namespace StandInCamera
             int stride = (PixelPerLine * bytes + 3) & ~3;
             byte[] dib = new byte[stride * Lines];
             GCHandle pin = GCHandle.Alloc(dib, GCHandleType.Pinned);
-            Pixels.Write(pin.AddrOfPinnedObject(), stride, bytes, true, PixelPerLine, Lines, (x, y) => Pixels.Read(data, PixelPerLine * Bytes, Bytes, BottomUp, Lines, x, y));
+            Pixels.Write(pin.AddrOfPinnedObject(), stride, bytes, true, PixelPerLine, Lines, Pixel);
             pin.Free();
             return dib;
         }
@@ -161,7 +165,7 @@ namespace StandInCamera
                 bmp.Palette = pal;
             }
             BitmapData dst = bmp.LockBits(new Rectangle(0, 0, PixelPerLine, Lines), ImageLockMode.WriteOnly, bmp.PixelFormat);
-            Pixels.Write(dst.Scan0, dst.Stride, bits / 8, false, PixelPerLine, Lines, (x, y) => Pixels.Read(data, PixelPerLine * Bytes, Bytes, BottomUp, Lines, x, y));
+            Pixels.Write(dst.Scan0, dst.Stride, bits / 8, false, PixelPerLine, Lines, Pixel);
             bmp.UnlockBits(dst);
             return bmp;
         }
