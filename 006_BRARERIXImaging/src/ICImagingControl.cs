@@ -422,6 +422,8 @@ namespace BRARERIX.Imaging
             try
             {
                 this.axICImagingControl1.LiveStop();
+                // the ring buffers may change until the next LiveStart samples them again
+                _ImageBufferCache = null;
             }
             catch (COMException ex)
             {

@@ -122,6 +122,9 @@ namespace Imaging.Tests
             Assert.Equal(200, ic.ImageActiveBuffer[0, 0]);
             ic.LiveStop();
             Assert.False(ic.LiveVideoRunning);
+            // the ring buffers change between two runs of live video
+            ic.ImageRingBufferSize = 3;
+            Assert.Equal(3, ic.ImageBuffers.Length);
         }
 
         [Fact]
