@@ -3431,7 +3431,7 @@ public class AxICImagingControl : AxHost
         return ocx.get_OverlayBitmapAtPath(overlayToFetch);
     }
 
-    public virtual FrameFilter FrameFilterCreate_(Int32 filterPtr) {
+    public virtual FrameFilter FrameFilterCreate_(Int64 filterPtr) {
         if (ocx == null) {
             throw new AxHost.InvalidActiveXStateException("FrameFilterCreate_", AxHost.ActiveXInvokeKind.MethodInvoke);
         }

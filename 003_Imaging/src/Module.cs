@@ -98,18 +98,18 @@ internal unsafe partial class Module
 
     public static void AdapterLockParams(CFrameFilterAdapter* adapter)
     {
-        GetLockTarget((bh*)((byte*)adapter + 8)).WaitOne();
+        GetLockTarget((bh*)((byte*)adapter + 12)).WaitOne();
     }
 
     public static void AdapterUnlockParams(CFrameFilterAdapter* adapter)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 12)));
         ((Mutex)handle.Target).ReleaseMutex();
     }
 
     public static int AdapterSetDataParam(CFrameFilterAdapter* adapter, ushort* name, void* pData, uint length)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 4)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
         FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
         for (int i = 0; i < impl.m_DataParams.Count; i++)
         {
@@ -131,7 +131,7 @@ internal unsafe partial class Module
 
     public static int AdapterGetDataParamLength(CFrameFilterAdapter* adapter, ushort* name, uint* length)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 4)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
         FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
         for (int i = 0; i < impl.m_DataParams.Count; i++)
         {
@@ -148,7 +148,7 @@ internal unsafe partial class Module
 
     public static int AdapterGetDataParam(CFrameFilterAdapter* adapter, ushort* name, void* pData, uint* length)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 4)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
         FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
         for (int i = 0; i < impl.m_DataParams.Count; i++)
         {

@@ -540,7 +540,7 @@ namespace ICImagingControl3
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [return: MarshalAs(UnmanagedType.Interface)]
         FrameFilter FrameFilterCreate_(
-            [In] int FilterPtr);
+            [In] long FilterPtr);
 
         [DispId(214)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]

@@ -400,7 +400,7 @@ namespace StandInCamera
         public FrameFilterInfos FrameFilterInfos => new FrameFilterInfoList();
         public FrameFilters DeviceFrameFilters { get; } = new FrameFilterList();
         public FrameFilters DisplayFrameFilters { get; } = new FrameFilterList();
-        public FrameFilter FrameFilterCreate_(int filterPtr) => new StandInFrameFilter { Adapter = filterPtr };
+        public FrameFilter FrameFilterCreate_(long filterPtr) => new StandInFrameFilter { Adapter = filterPtr };
         public FrameFilter FrameFilterCreateString(string filterName, string moduleName) => throw Error("The frame filter \"" + filterName + "\" is not installed.", E_INVALIDARG);
         public FrameFilter FrameFilterCreate(FrameFilterInfo info) => throw Error("No frame filter is installed.", E_INVALIDARG);
 

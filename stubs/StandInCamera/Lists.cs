@@ -90,7 +90,7 @@ namespace StandInCamera
     // A frame filter keeps the managed filter's adapter it was made for; there is no filter graph here to run it.
     public class StandInFrameFilter : FrameFilter
     {
-        public int Adapter { get; set; }
+        public long Adapter { get; set; }
     }
 
     public class StandInFrameHandlerSink : FrameHandlerSink

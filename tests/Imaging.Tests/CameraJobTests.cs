@@ -4,6 +4,7 @@ using System.Collections.Generic;
 using System.Drawing;
 using System.Drawing.Imaging;
 using System.IO;
+using System.Linq;
 using System.Reflection;
 using System.Text;
 using System.Windows.Forms;
@@ -340,6 +341,7 @@ namespace Imaging.Tests
         [FilterInfo("Test filter")]
         public class TestFilter : FrameFilterImpl
         {
+            public TestFilter() { AddDataParam("data", data => { }, () => new byte[3]); }
             public override void GetSupportedInputTypes(ArrayList frameTypes) { }
             public override bool GetTransformOutputTypes(FrameType inType, ArrayList outTypes) => false;
             public override bool Transform(IFrame src, IFrame dest) => false;
@@ -349,15 +351,28 @@ namespace Imaging.Tests
             ((FrameFilterInfo)typeof(FrameFilter).GetField("m_CreationInfo", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(filter)).Name;
 
         [Fact]
-        public void CreatesTheProgramsFrameFiltersByInstanceAndByName()
+        public unsafe void CreatesTheProgramsFrameFiltersByInstanceAndByName()
         {
             // the filter is looked up in the program's assembly: this one runs as the program here
             if (Assembly.GetEntryAssembly() == null)
                 AppDomain.CurrentDomain.ExecuteAssembly(typeof(Program).Assembly.Location);
             ICImagingControl ic = Control();
-            Assert.Equal("Test filter", CreationName(ic.FrameFilterCreate(new TestFilter())));
+            FrameFilter filter = ic.FrameFilterCreate(new TestFilter());
+            Assert.Equal("Test filter", CreationName(filter));
             Assert.Equal("Test filter", CreationName(ic.FrameFilterCreate("Test filter")));
             Assert.Throws<System.Runtime.InteropServices.COMException>(() => ic.FrameFilterCreate("No such filter"));
+
+            // the camera's calls through the filter's adapter reach its parameter lock and its data parameters
+            Assembly library = typeof(FrameFilter).Assembly;
+            object ocx = typeof(FrameFilter).GetField("m_FrameFilter", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(filter);
+            object adapter = new IntPtr(((StandInCamera.StandInFrameFilter)ocx).Adapter);
+            Func<string, object[], object> call = (name, args) => library.GetType("Module").GetMethod(name).Invoke(null, new[] { adapter }.Concat(args).ToArray());
+            call("AdapterLockParams", new object[0]);
+            call("AdapterUnlockParams", new object[0]);
+            uint length = 0;
+            fixed (char* name = "data")
+                Assert.Equal(0, call("AdapterGetDataParamLength", new object[] { (IntPtr)name, (IntPtr)(&length) }));
+            Assert.Equal(3u, length);
         }
 
         [Fact]

@@ -51,9 +51,9 @@ public class FilterInfoAttribute : System.Attribute
             Module.CreateLockRoot(&m_pAdapter->paramLock, paramLock);
         }
 
-        public int getPtr()
+        public long getPtr()
         {
-            return (int)m_pAdapter;
+            return (long)m_pAdapter;
         }
 
 

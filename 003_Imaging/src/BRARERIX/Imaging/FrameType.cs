@@ -36,6 +36,14 @@ namespace BRARERIX.Imaging
         }
 
         /// <summary>
+        /// Frees the frame type information
+        /// </summary>
+        unsafe ~FrameType()
+        {
+            Marshal.FreeHGlobal((IntPtr)m_pInfo);
+        }
+
+        /// <summary>
         /// Returns the matching System.Drawing.Imaging.PixelFormat
         /// </summary>
         public System.Drawing.Imaging.PixelFormat PixelFormat
