@@ -24,7 +24,7 @@ namespace ClientExample
                 {
                     Thread.Sleep(50);
                 }
-                int[] image = (int[])camera.ImageArray;
+                int[,] image = (int[,])camera.ImageArray;
                 long sum = 0;
                 foreach (int v in image)
                 {

@@ -49,7 +49,7 @@ namespace ASCOM.DMKCCD
         BRARERIX.Imaging.ImageBuffer ImgBuffer;
         private bool camExposing;
         [MarshalAs(UnmanagedType.SafeArray, SafeArraySubType = VarEnum.VT_I2)]
-        private int[] imageArray;
+        private int[,] imageArray;
 
         CameraPropertiesForm propertiesForm;
 
@@ -322,6 +322,8 @@ namespace ASCOM.DMKCCD
             {
                 if (value)
                 {
+                    if (Connected)
+                        return; // already connected
                     propertiesForm = new CameraPropertiesForm();
                     doLog("Connected::true Connect!");
                     ShowCameraPropertiesForm();
@@ -345,7 +347,7 @@ namespace ASCOM.DMKCCD
                     icImagingControl1.MemoryCurrentGrabberColorformat = BRARERIX.Imaging.ICImagingControlColorformats.ICY8;
                     icImagingControl1.LiveStart();
                     propertiesForm.InitSliders();
-                } else
+                } else if (icImagingControl1 != null) // nothing to close before a connect
                 {
                     if (icImagingControl1.LiveVideoRunning)
                     {
@@ -458,7 +460,7 @@ namespace ASCOM.DMKCCD
                 ImgBuffer = icImagingControl1.ImageActiveBuffer;
                 int bytesPerLine = (ImgBuffer.BitsPerPixel) / 8 * (int)this.NumX;
 
-                this.imageArray = new int[NumX * NumY];
+                this.imageArray = new int[NumX, NumY];
                 doLog("Bytes Per Line" + bytesPerLine);
                 doLog("ImageArray.Read Image");
 
@@ -470,13 +472,14 @@ namespace ASCOM.DMKCCD
                     {
                         for (x = 0; x < bytesPerLine; x++)
                         {
-                            imageArray[y * bytesPerLine + x] = ImgBuffer[x + StartX, y + StartY];
+                            imageArray[x, y] = ImgBuffer[x + StartX, y + StartY];
                         }
                     }
 
                 } catch (Exception e)
                 {
                     doLog(e.StackTrace);
+                    throw;
                 }
                 doLog("ImageArray:" + imageArray);
                 return this.imageArray;
@@ -501,7 +504,7 @@ namespace ASCOM.DMKCCD
             {
                 imageReady = value;
             }
-            get { return !camExposing; }
+            get { return imageReady && !camExposing; }
         }
 
         /// <summary>
@@ -659,12 +662,12 @@ namespace ASCOM.DMKCCD
         {
             doLog("doExpose");
             this.ImageReady = false;
-            propertiesForm.Enabled = false;
+            propertiesForm.BeginInvoke((MethodInvoker)delegate { propertiesForm.Enabled = false; });
             camExposing = true;
             TimeSpan elapsed = stopTime - startTime;
             TimeSpan expTime = TimeSpan.FromSeconds(this.Duration);
             int seconds = (int)(elapsed.Seconds);
-            while (expTime > elapsed)
+            while (expTime > elapsed && camExposing)
             {
                 elapsed = stopTime - startTime;
                 stopTime = System.DateTime.Now;
@@ -673,7 +676,8 @@ namespace ASCOM.DMKCCD
             }
             doLog("icImagingControl1.MemorySnapImage");
             icImagingControl1.MemorySnapImage();
-            propertiesForm.Enabled = true;
+            this.ImageReady = true;
+            propertiesForm.BeginInvoke((MethodInvoker)delegate { propertiesForm.Enabled = true; });
             camExposing = false;
             doLog("End of doExpose");
         }
@@ -713,6 +717,7 @@ namespace ASCOM.DMKCCD
             } catch (Exception e)
             {
                 doLog(e.StackTrace);
+                throw;
             }
             doLog("StartExposure:: Start Exposure");
             startTime = System.DateTime.Now;
@@ -760,6 +765,9 @@ namespace ASCOM.DMKCCD
             doLog("StopExposure: Entry");
                 propertiesForm.Enabled = true;
             camExposing = false;
+            // the exposure thread snaps at once: the image is ready when this returns
+            if (t != null)
+                t.Join();
         }
 
         #endregion

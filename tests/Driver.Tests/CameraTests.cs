@@ -3,7 +3,6 @@ using System.Drawing;
 using System.Drawing.Imaging;
 using System.IO;
 using System.Linq;
-using System.Reflection;
 using System.Threading;
 using System.Windows.Forms;
 using ASCOM.DMKCCD;
@@ -116,16 +115,20 @@ namespace Driver.Tests
                 Assert.True(cam.ImageReady);
                 Assert.Equal(CameraStates.cameraIdle, cam.CameraState);
 
-                int[] image = (int[])cam.ImageArray;
-                Assert.Equal(60, image.Length);
+                int[,] image = (int[,])cam.ImageArray;
+                Assert.Equal(new[] { 10, 6 }, new[] { image.GetLength(0), image.GetLength(1) });
                 for (int y = 0; y < 6; y++)
                     for (int x = 0; x < 10; x++)
-                        Assert.Equal(CameraFixture.Pixel(x + 5, y + 7), image[y * 10 + x]);
+                        Assert.Equal(CameraFixture.Pixel(x + 5, y + 7), image[x, y]);
             }
             finally
             {
                 cam.Connected = false;
             }
+            // without a camera no exposure starts
+            Camera unconnected = new Camera();
+            Assert.Throws<NullReferenceException>(() => unconnected.StartExposure(0.3, true));
+            Assert.Equal(CameraStates.cameraIdle, unconnected.CameraState);
         }
 
         [Fact]
@@ -134,6 +137,8 @@ namespace Driver.Tests
             Camera cam = (Camera)Connect();
             try
             {
+                cam.NumX = 3;
+                cam.NumY = 2;
                 cam.StartExposure(1.0, true);
                 Thread.Sleep(100);
                 Assert.Equal(CameraStates.cameraExposing, cam.CameraState);
@@ -141,8 +146,8 @@ namespace Driver.Tests
                 Assert.Equal(CameraStates.cameraIdle, cam.CameraState);
                 Assert.True(cam.ImageReady);
                 Assert.True(ShownForm().Enabled);
-                // the exposure thread still snaps at its end: let it finish before disconnecting
-                ((Thread)typeof(Camera).GetField("t", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(cam)).Join();
+                // the image was snapped as the exposure stopped
+                Assert.Equal(new int[,] { { 0, 5 }, { 3, 8 }, { 6, 11 } }, (int[,])cam.ImageArray);
             }
             finally
             {
