@@ -288,21 +288,22 @@ Public Class Form1
         Dim SprachFile As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath) & "\Language.txt"
 
         Try
-            Dim objReader As New StreamReader(SprachFile, Encoding.Default)
-            Dim sLine As String
-            Dim sLine2 As String
+            Using objReader As New StreamReader(SprachFile, Encoding.Default)
+                Dim sLine As String
+                Dim sLine2 As String
 
-            ' Language.txt holds lines ":n", each followed by the text for SprachText(n) on the
-            ' next line; other lines are skipped. n must lie in 0..100.
-            Do While objReader.Peek() >= 1
-                sLine = objReader.ReadLine()
-                If sLine <> "" Then
-                    If sLine.Substring(0, 1) = ":" Then
-                        sLine2 = sLine.Substring(1)
-                        SprachText(CInt(sLine2)) = objReader.ReadLine()
+                ' Language.txt holds lines ":n", each followed by the text for SprachText(n) on the
+                ' next line; other lines are skipped. n must lie in 0..100.
+                Do While objReader.Peek() >= 1
+                    sLine = objReader.ReadLine()
+                    If sLine <> "" Then
+                        If sLine.Substring(0, 1) = ":" Then
+                            sLine2 = sLine.Substring(1)
+                            SprachText(CInt(sLine2)) = objReader.ReadLine()
+                        End If
                     End If
-                End If
-            Loop
+                Loop
+            End Using
 
             Me.GroupBox1.Text = Me.SprachText(1)
             Me.Label1.Text = Me.SprachText(2)
@@ -1236,6 +1237,7 @@ Public Class Form1
         Dim b As Double
         b = Koordinatenparser(Me.TextBox_Breitengrad.Text)
         ' Eingabe aus Textbox in der Registry abspeichern
+        reg_WCS_Config.Close()
         reg_WCS_Config = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\\\\WCS", True)
         reg_WCS_Config.SetValue("Breitengrad", Me.TextBox_Breitengrad.Text)
     End Sub
@@ -1336,7 +1338,7 @@ Public Class Form1
         ' Atan only returns -90..90°, so for points left of centre the result is negated, which is
         ' the same as adding 180°. For example, with CamAlpha 0 the point (220, 240) gives radius
         ' 100 and angle 0; cos 0 = 1, negated to -100, so x = 220 again.
-        tan = Math.Atan(y_tan / x_tan)
+        If x_tan <> 0 Or y_tan <> 0 Then tan = Math.Atan(y_tan / x_tan) ' die Bildmitte bleibt ohne Winkel (0/0)
         delta3 = tan + CamAlpha
         Theta = Math.Sqrt((y_tan ^ 2) + (x_tan ^ 2))
         Delta2 = Theta * Math.Cos(delta3)
@@ -1357,7 +1359,7 @@ Public Class Form1
         Dim tan As Double
         Dim delta3 As Double
         Dim h As Double
-        tan = Math.Atan(y_tan / x_tan)
+        If x_tan <> 0 Or y_tan <> 0 Then tan = Math.Atan(y_tan / x_tan) ' die Bildmitte bleibt ohne Winkel (0/0)
         delta3 = tan + CamAlpha
         Theta = Math.Sqrt((y_tan ^ 2) + (x_tan ^ 2))
         ' This is the same rotation as RotateX, using the sine for the Y coordinate.
@@ -1411,6 +1413,8 @@ Public Class Form1
         If ImageProcessing = True Then Exit Sub
         ImageProcessing = True
 
+        ' Finally gibt den nächsten Takt auch nach einem Fehler frei
+        Try
         Try
             ' Take a snapshot. 
             With Me.IcImagingControl1
@@ -1422,6 +1426,9 @@ Public Class Form1
             End With
 
         Catch
+            ' Kein neues Bild: Kamerafehler melden, dieser Takt wird ausgelassen
+            WebCamError = True
+            Exit Sub
         End Try
 
         Dim bmpScreen2 As New Bitmap(bmpScreen)
@@ -1564,7 +1571,11 @@ Public Class Form1
         If CalibrationStep > 0 Then
             Me.Analysefenster.Image = CType(bmpScreen2, System.Drawing.Image).Clone
         End If
+        If g IsNot Nothing Then g.Dispose()
+        bmpScreen2.Dispose()
+        Finally
         ImageProcessing = False
+        End Try
 
     End Sub
 

@@ -127,6 +127,13 @@ Public Class Jobs
                  Assert.True(Feld(f, "Err_BildBereich"))
                  CType(Ctl(f, "btnStop"), Button).PerformClick()
                  Assert.False(Feld(f, "Err_BildBereich"))
+                 ' Liefert die Kamera kein Bild, meldet der Takt den Fehler und gibt den nächsten Takt frei
+                 StartKnopf(f)
+                 Bild(f)
+                 Directory.Delete(Path.Combine(Ordner, "bilder"), True)
+                 Bild(f)
+                 Assert.True(Feld(f, "WebCamError"))
+                 Assert.False(Feld(f, "ImageProcessing"))
              End Sub)
     End Sub
 
@@ -158,6 +165,20 @@ Public Class Jobs
                  Assert.Equal("Altitude correction: turn the altitude screw until the star sits in the green circle. Raise the altitude. The correction is larger than the picture: move the star 2x the distance of the markers first, then into the green circle.", Txt(f, "TextBox_Info"))
                  Assert.Equal(Color.Green.ToArgb(), Pixel(f, f.RotateX(320, 304) + 10, f.RotateY(320, 304)).ToArgb())
                  Assert.Equal(Color.Red.ToArgb(), Pixel(f, f.RotateX(320, 176) + 10, f.RotateY(320, 176)).ToArgb())
+             End Sub)
+        ' 1 px Drift in 100 Minuten: Mittelwert 0, beide Marken in der Bildmitte
+        Lauf(Sub()
+                 Bilder(0, P(300, 240), P(300, 240), P(300, 241))
+                 Dim f = Starten()
+                 StartKnopf(f)
+                 Bild(f)
+                 Klick(f, 300, 240)
+                 Bild(f, 1)
+                 Bild(f, 6000)
+                 Assert.Equal(0, Feld(f, "Korr_Mittelwert"))
+                 CType(Ctl(f, "btnKorrektur"), Button).PerformClick()
+                 Bild(f)
+                 Assert.Equal("Altitude correction: turn the altitude screw until the star sits in the green circle.", Txt(f, "TextBox_Info"))
              End Sub)
     End Sub
 
