@@ -407,11 +407,11 @@ Public Class Form1
                 Min = CDbl(koordinaten.Substring(sp1 + 1, sp2 - sp1 - 1))
                 Sek = CDbl(koordinaten.Substring(sp2 + 1, sp4 - sp2 - 1))
                 Min += (Sek / 60)
-                Bogenmaß = CDbl(Grad) + (Min / 60)
+                Bogenmaß = Grad + (Min / 60)
             ElseIf sp1 > 0 And sp3 > 0 And sp2 > 0 Then
                 Grad = CDbl(koordinaten.Substring(0, sp1))
                 Min = CDbl(koordinaten.Substring(sp1 + 1, sp2 - sp1 - 1))
-                Bogenmaß = CDbl(Grad) + (Min / 60)
+                Bogenmaß = Grad + (Min / 60)
             Else
                 Bogenmaß = CDbl(koordinaten)
             End If
@@ -437,7 +437,7 @@ Public Class Form1
         StrPos = 0
         For i = str.Length To 0 Step -1
             zk = CType(str.Substring(i), Char)
-            If zk = sch Then StrPos = CShort(i)
+            If zk = sch Then StrPos = i
         Next
     End Function
 
@@ -485,9 +485,9 @@ Public Class Form1
         g.DrawLine(New Pen(Color.DarkOrange), 0, CInt(CamResY / 2) - 3, CamResX, CInt(CamResY / 2) - 3)
         g.DrawLine(New Pen(Color.DarkOrange), 0, CInt(CamResY / 2) + 3, CamResX, CInt(CamResY / 2) + 3)
 
-        Me.Analysefenster.Image = CType(bmpScreen2, System.Drawing.Image).Clone
+        Me.Analysefenster.Image = bmpScreen2.Clone
         g.Dispose()
-        CType(bmpScreen2, System.Drawing.Image).Dispose()
+        bmpScreen2.Dispose()
 
     End Sub
 
@@ -495,7 +495,7 @@ Public Class Form1
 
 #Region " Maus-Click Fadenkreuz-Center festlegen "
 
-    Private Sub panel1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Analysefenster.MouseDown
+    Private Sub Analysefenster_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Analysefenster.MouseDown
 
         Dim MouseDownX As Integer
         Dim MouseDownY As Integer
@@ -584,7 +584,6 @@ Public Class Form1
             For y = Start_Y To Start_Y + Analyse_Y
                 For x = Start_X To Start_X + Analyse_X
                     Dim col2 As Color = bmpScreen2.GetPixel(x, y)
-                    Dim i As Long = col2.ToArgb
 
                     ' Brightness is R+G+B, 0..765. With CheckBox_invert the scale is flipped, so a
                     ' dark star on a light background scores high.
@@ -635,17 +634,17 @@ Public Class Form1
                 Stern_Y = HM_Y
 
                 g = Graphics.FromImage(bmpScreen2)
-                Me.Analysefenster.Image = CType(bmpScreen2, System.Drawing.Image).Clone
+                Me.Analysefenster.Image = bmpScreen2.Clone
                 g.Dispose()
-                CType(bmpScreen2, System.Drawing.Image).Dispose()
+                bmpScreen2.Dispose()
                 Exit Sub
             End If
 
             ' Y is taken the other way round because image rows grow downward, so a star moving up
             ' on screen gives a positive Diff_Y. Both differences are in pixels relative to the
             ' current origin.
-            Diff_X = CShort(HM_X - Ursprung_X)        ' aktuelle Abweichung der X-Achse in Pixel
-            Diff_Y = CShort(Ursprung_Y - HM_Y)        ' aktuelle Abweichung der Y-Achse in Pixel
+            Diff_X = HM_X - Ursprung_X        ' aktuelle Abweichung der X-Achse in Pixel
+            Diff_Y = Ursprung_Y - HM_Y        ' aktuelle Abweichung der Y-Achse in Pixel
 
             Messwerte_XY += 1 ' Anzahl der Messwerte für einen Messpunkt
             ' Only the first five frames feed the position average; later frames leave MP_X and
@@ -679,8 +678,8 @@ Public Class Form1
             ' first tracked position, which is set further down while the origin is still zero.
             If Messwerte_XY = 5 Then
                 ' Ursprungswerte festlegen
-                Ursprung_X = CInt(CDec(MP_X_Mittelwert))
-                Ursprung_Y = CInt(CDec(MP_Y_Mittelwert))
+                Ursprung_X = MP_X_Mittelwert
+                Ursprung_Y = MP_Y_Mittelwert
             End If
 
 
@@ -700,14 +699,13 @@ Public Class Form1
 
 
                 Dim myRectangle As New Rectangle((Stern_X - 20), Stern_Y - 20, 40, 40)
-                Dim rec1 As Rectangle = myRectangle
 
-                g.DrawLine(New Pen(Color.Maroon), CInt(Ursprung_X) - 3, 0, CInt(Ursprung_X) - 3, CamResY)
-                g.DrawLine(New Pen(Color.Maroon), CInt(Ursprung_X) + 3, 0, CInt(Ursprung_X) + 3, CamResY)
-                g.DrawLine(New Pen(Color.Maroon), 0, CInt(Ursprung_Y) - 3, CamResX, CInt(Ursprung_Y) - 3)
-                g.DrawLine(New Pen(Color.Maroon), 0, CInt(Ursprung_Y) + 3, CamResX, CInt(Ursprung_Y) + 3)
+                g.DrawLine(New Pen(Color.Maroon), Ursprung_X - 3, 0, Ursprung_X - 3, CamResY)
+                g.DrawLine(New Pen(Color.Maroon), Ursprung_X + 3, 0, Ursprung_X + 3, CamResY)
+                g.DrawLine(New Pen(Color.Maroon), 0, Ursprung_Y - 3, CamResX, Ursprung_Y - 3)
+                g.DrawLine(New Pen(Color.Maroon), 0, Ursprung_Y + 3, CamResX, Ursprung_Y + 3)
 
-                g.DrawEllipse(New Pen(Color.Red, 2), rec1)
+                g.DrawEllipse(New Pen(Color.Red, 2), myRectangle)
 
                 ' Last_X and Last_Y are both 0 only before the first tracked frame, either at
                 ' launch or after Stop. This point marks the start of the measurement. It also
@@ -725,14 +723,14 @@ Public Class Form1
                 Me.Status.AppendText(" dt: " & MesszeitSekunden & " Sekunden" & vbNewLine)
                 If MesszeitSekunden <= 20 Then Bedienungshinweis("MessungLäuft")
 
-                Last_X = CShort(HM_X)
-                Last_Y = CShort(HM_Y)
+                Last_X = HM_X
+                Last_Y = HM_Y
 
                 ' An origin of 0 means none has been set yet; a mouse click and Stop both zero it.
                 ' The first tracked position therefore becomes the provisional origin.
                 If Ursprung_X = 0 Or Ursprung_Y = 0 Then
-                    Ursprung_X = CShort(HM_X)
-                    Ursprung_Y = CShort(HM_Y)
+                    Ursprung_X = HM_X
+                    Ursprung_Y = HM_Y
                 End If
 
                 ' Only seconds 1..1499 are stored. Beyond 1500 s (25 minutes) the charts stop
@@ -773,7 +771,7 @@ Public Class Form1
                         For tt = 10 To CType(MesszeitSekunden, Integer) Step 10
 
                             ' Bildspur (Vorlaufanzeige)
-                            g.DrawEllipse(New Pen(Color.Gold, 2), CInt(dpx(tt)) + Ursprung_X - 1, Ursprung_Y - CInt(dpy(tt)) - 1, 2, 2)
+                            g.DrawEllipse(New Pen(Color.Gold, 2), dpx(tt) + Ursprung_X - 1, Ursprung_Y - dpy(tt) - 1, 2, 2)
 
                         Next
 
@@ -797,15 +795,15 @@ Public Class Form1
 
                     If RadioButton_RA.Checked Then
 
-                        Dim tanTheta1 As Double = Math.Sin(((Koordinatenparser(Me.TextBox_Breitengrad.Text) - Koordinatenparser(Me.TextBox_DEC_Stern.Text)) * Math.PI / 180))
-                        Dim tanTheta2 As Double = Math.Cos(((Koordinatenparser(Me.TextBox_Breitengrad.Text)) * Math.PI / 180))
+                        Dim sinBreiteMinusDEC As Double = Math.Sin(((Koordinatenparser(Me.TextBox_Breitengrad.Text) - Koordinatenparser(Me.TextBox_DEC_Stern.Text)) * Math.PI / 180))
+                        Dim cosBreite As Double = Math.Cos(((Koordinatenparser(Me.TextBox_Breitengrad.Text)) * Math.PI / 180))
 
                         ' In RA mode the drift rate is scaled by sin(latitude - declination) /
                         ' cos(latitude), with both angles parsed from the text boxes in degrees.
                         ' For example, latitude 48 and declination 0 give sin 48° / cos 48° ≈
                         ' 1.11, so 5 px of Y drift in 120 s yields 228.6 * 1.11 * 5 / 2 ≈ 635.
-                        Diff_Korr_Max = CInt(228.6 * tanTheta1 / tanTheta2 * ((Me.Diff_Y) / (MesszeitSekunden / 60)))
-                        Delta = CInt(Diff_Korr_Max)
+                        Diff_Korr_Max = CInt(228.6 * sinBreiteMinusDEC / cosBreite * ((Me.Diff_Y) / (MesszeitSekunden / 60)))
+                        Delta = Diff_Korr_Max
                         Status.AppendText(" ddA: " & Diff_Korr_Max & vbNewLine)
 
                     Else ' Polhöhe
@@ -814,7 +812,7 @@ Public Class Form1
                         ' even 572. MesszeitSekunden is above 20 here, so the division never
                         ' divides by zero.
                         Diff_Korr_Max = CInt(228.6 * ((Me.Diff_Y) / (MesszeitSekunden / 60)))
-                        Delta = CInt(Diff_Korr_Max)
+                        Delta = Diff_Korr_Max
                         Status.AppendText(" ddA: " & Diff_Korr_Max & vbNewLine)
 
                     End If
@@ -847,19 +845,18 @@ Public Class Form1
                     If MW5 > 635 Then MW5 = 635
 
                     ' Korrekturanzeige
-                    Dim myRectangle3 As New Rectangle(CInt(MW5) - 10, Last_Y - 10, 20, 20)
-                    Dim rec3 As Rectangle = myRectangle3
-                    g.DrawEllipse(New Pen(Color.DimGray, 2), rec3)
+                    Dim myRectangle3 As New Rectangle(MW5 - 10, Last_Y - 10, 20, 20)
+                    g.DrawEllipse(New Pen(Color.DimGray, 2), myRectangle3)
 
-                    g.DrawLine(New Pen(Color.DimGray, 1), CInt(MW5) - 3, 0, CInt(MW5) - 3, CamResY)
-                    g.DrawLine(New Pen(Color.DimGray, 1), CInt(MW5) + 3, 0, CInt(MW5) + 3, CamResY)
+                    g.DrawLine(New Pen(Color.DimGray, 1), MW5 - 3, 0, MW5 - 3, CamResY)
+                    g.DrawLine(New Pen(Color.DimGray, 1), MW5 + 3, 0, MW5 + 3, CamResY)
                 Else
                     btnKorrektur.Enabled = False
                 End If
             End If
-            Me.Analysefenster.Image = CType(bmpScreen2, System.Drawing.Image).Clone
+            Me.Analysefenster.Image = bmpScreen2.Clone
             g.Dispose()
-            CType(bmpScreen2, System.Drawing.Image).Dispose()
+            bmpScreen2.Dispose()
         End If
 
 
@@ -1000,11 +997,10 @@ Public Class Form1
             If K_Wert > 600 Then K_Wert = 600
             If K_Wert < -600 Then K_Wert = -600
 
-            If CInt(K_Wert * InvertRA) > 0 Then
+            If K_Wert * InvertRA > 0 Then
 
                 Dim Punkt_Pos1, Punkt_Pos_X As Short
-                Dim N As Rectangle, i As Rectangle, E As Rectangle
-                Dim K As Rectangle
+                Dim N As Rectangle, E As Rectangle
 
                 ' The markers sit symmetrically about the centre column: K = 200 gives 220 and 420
                 ' before rotation. The sign of K_Wert * InvertRA decides which side gets green and
@@ -1013,12 +1009,10 @@ Public Class Form1
                 Punkt_Pos_X = CShort((CamResX / 2) + ((K_Wert * InvertRA) / 2))
 
                 N = New Rectangle(RotateX(Punkt_Pos1, CInt((CamResY / 2))) - 10, RotateY(Punkt_Pos1, CInt((CamResY / 2))) - 10, 20, 20)
-                i = N
-                g.DrawEllipse(New Pen(Color.Green, 2), i)
+                g.DrawEllipse(New Pen(Color.Green, 2), N)
 
                 E = New Rectangle(RotateX(Punkt_Pos_X, CInt((CamResY / 2))) - 10, RotateY(Punkt_Pos_X, CInt((CamResY / 2))) - 10, 20, 20)
-                K = E
-                g.DrawEllipse(New Pen(Color.Red, 2), K)
+                g.DrawEllipse(New Pen(Color.Red, 2), E)
 
                 g.DrawLine(New Pen(Color.DarkGray, 1), RotateX(Punkt_Pos1 + 10, 237), RotateY(Punkt_Pos1 + 10, 237), RotateX(Punkt_Pos_X - 10, 237), RotateY(Punkt_Pos_X - 10, 237))
                 g.DrawLine(New Pen(Color.DarkGray, 1), RotateX(Punkt_Pos1 + 10, 243), RotateY(Punkt_Pos1 + 10, 243), RotateX(Punkt_Pos_X - 10, 243), RotateY(Punkt_Pos_X - 10, 243))
@@ -1032,18 +1026,16 @@ Public Class Form1
                 K_Wert = K_Wert * -1
 
                 Dim Punkt_Pos2, Punkt_Pos_X1 As Short
-                Dim N2 As Rectangle, i2 As Rectangle, W2 As Rectangle
+                Dim N2 As Rectangle, W2 As Rectangle
 
                 Punkt_Pos2 = CShort((CamResX / 2) - ((K_Wert * InvertRA) / 2))
                 Punkt_Pos_X1 = CShort((CamResX / 2) + ((K_Wert * InvertRA) / 2))
 
                 W2 = New Rectangle(RotateX(Punkt_Pos2, 241) - 10, RotateY(Punkt_Pos2, 241) - 10, 20, 20)
-                i2 = W2
-                g.DrawEllipse(New Pen(Color.Red, 2), i2)
+                g.DrawEllipse(New Pen(Color.Red, 2), W2)
 
                 N2 = New Rectangle(RotateX(Punkt_Pos_X1, 239) - 10, RotateY(Punkt_Pos_X1, 239) - 10, 20, 20)
-                i2 = N2
-                g.DrawEllipse(New Pen(Color.Green, 2), i2)
+                g.DrawEllipse(New Pen(Color.Green, 2), N2)
 
                 g.DrawLine(New Pen(Color.DarkGray, 1), RotateX(Punkt_Pos2 - 10, 237), RotateY(Punkt_Pos2 - 10, 237), RotateX(Punkt_Pos_X1 + 10, 237), RotateY(Punkt_Pos_X1 + 10, 237))
                 g.DrawLine(New Pen(Color.DarkGray, 1), RotateX(Punkt_Pos2 - 10, 243), RotateY(Punkt_Pos2 - 10, 243), RotateX(Punkt_Pos_X1 + 10, 243), RotateY(Punkt_Pos_X1 + 10, 243))
@@ -1062,21 +1054,19 @@ Public Class Form1
             ' height.
             If K_Wert > 420 Then K_Wert = 420
             If K_Wert < -420 Then K_Wert = -420
-            If CInt(K_Wert * InvertDEC) < 0 Then
+            If K_Wert * InvertDEC < 0 Then
                 K_Wert = K_Wert * -1
                 Dim Punkt_Pos3, Punkt_Pos_X2 As Short
-                Dim W3 As Rectangle, i3 As Rectangle, K3 As Rectangle
+                Dim W3 As Rectangle, K3 As Rectangle
 
                 Punkt_Pos3 = CShort((CamResY / 2) - ((K_Wert * InvertDEC) / 2))
                 Punkt_Pos_X2 = CShort((CamResY / 2) + ((K_Wert * InvertDEC) / 2))
 
                 W3 = New Rectangle(RotateX(CInt(CamResX / 2), Punkt_Pos3) - 10, RotateY(CInt(CamResX / 2), Punkt_Pos3) - 10, 20, 20)
-                i3 = W3
-                g.DrawEllipse(New Pen(Color.Green, 2), i3)
+                g.DrawEllipse(New Pen(Color.Green, 2), W3)
 
                 K3 = New Rectangle(RotateX(CInt(CamResX / 2), Punkt_Pos_X2) - 10, RotateY(CInt(CamResX / 2), Punkt_Pos_X2) - 10, 20, 20)
-                i3 = K3
-                g.DrawEllipse(New Pen(Color.Red, 2), i3)
+                g.DrawEllipse(New Pen(Color.Red, 2), K3)
 
                 g.DrawLine(New Pen(Color.DarkGray, 1), RotateX(317, Punkt_Pos3 + 10), RotateY(317, Punkt_Pos3 + 10), RotateX(317, Punkt_Pos_X2 - 10), RotateY(317, Punkt_Pos_X2 - 10))
                 g.DrawLine(New Pen(Color.DarkGray, 1), RotateX(323, Punkt_Pos3 + 10), RotateY(323, Punkt_Pos3 + 10), RotateX(323, Punkt_Pos_X2 - 10), RotateY(323, Punkt_Pos_X2 - 10))
@@ -1087,32 +1077,27 @@ Public Class Form1
                 g.DrawLine(New Pen(Color.Red, 1), RotateX(x1, Punkt_Pos_X2 + 3), RotateY(x1, Punkt_Pos_X2 + 3), RotateX(x2, Punkt_Pos_X2 + 3), RotateY(x2, Punkt_Pos_X2 + 3))
 
                 Dim myRectangle10 As New Rectangle(600 - (K_Wert * InvertDEC) - 3, CInt(CamResY / 2) - (K_Wert * InvertDEC) - 3, (K_Wert * InvertDEC * 2) + 6, (K_Wert * InvertDEC * 2) + 6)
-                Dim my10 As Rectangle = myRectangle10
                 Dim myRectangle11 As New Rectangle(600 - (K_Wert * InvertDEC) + 3, CInt(CamResY / 2) - (K_Wert * InvertDEC) + 3, (K_Wert * InvertDEC * 2) - 6, (K_Wert * InvertDEC * 2) - 6)
-                Dim my11 As Rectangle = myRectangle11
                 Dim myRectangle5 As New Rectangle(590, CInt(CamResY / 2) - 10, 20, 20)
-                Dim rec5 As Rectangle = myRectangle5
-                g.DrawEllipse(New Pen(Color.DarkRed, 2), rec5)
-                g.DrawEllipse(New Pen(Color.DarkGreen, 1), my10)
-                g.DrawEllipse(New Pen(Color.DarkGreen, 1), my11)
+                g.DrawEllipse(New Pen(Color.DarkRed, 2), myRectangle5)
+                g.DrawEllipse(New Pen(Color.DarkGreen, 1), myRectangle10)
+                g.DrawEllipse(New Pen(Color.DarkGreen, 1), myRectangle11)
 
                 g.DrawLine(New Pen(Color.DarkGreen, 1), 590, CInt(CamResY / 2) - 3, 600 - (K_Wert * InvertDEC) - 3, CInt(CamResY / 2) - 3)
                 g.DrawLine(New Pen(Color.DarkGreen, 1), 590, CInt(CamResY / 2) + 3, 600 - (K_Wert * InvertDEC) - 3, CInt(CamResY / 2) + 3)
 
             Else
                 Dim Punkt_Pos4, Punkt_Pos_X3 As Short
-                Dim W4 As Rectangle, i4 As Rectangle, K4 As Rectangle
+                Dim W4 As Rectangle, K4 As Rectangle
 
                 Punkt_Pos4 = CShort((CamResY / 2) + ((K_Wert * InvertDEC) / 2))
                 Punkt_Pos_X3 = CShort((CamResY / 2) - ((K_Wert * InvertDEC) / 2))
 
                 W4 = New Rectangle(RotateX(CInt(CamResX / 2), Punkt_Pos4) - 10, RotateY(CInt(CamResX / 2), Punkt_Pos4) - 10, 20, 20)
-                i4 = W4
-                g.DrawEllipse(New Pen(Color.Green, 2), i4)
+                g.DrawEllipse(New Pen(Color.Green, 2), W4)
 
                 K4 = New Rectangle(RotateX(CInt(CamResX / 2), Punkt_Pos_X3) - 10, RotateY(CInt(CamResX / 2), Punkt_Pos_X3) - 10, 20, 20)
-                i4 = K4
-                g.DrawEllipse(New Pen(Color.Red, 2), i4)
+                g.DrawEllipse(New Pen(Color.Red, 2), K4)
 
                 g.DrawLine(New Pen(Color.DarkGray, 1), RotateX(317, Punkt_Pos4 + 10), RotateY(317, Punkt_Pos4 + 10), RotateX(317, Punkt_Pos_X3 - 10), RotateY(317, Punkt_Pos_X3 - 10))
                 g.DrawLine(New Pen(Color.DarkGray, 1), RotateX(323, Punkt_Pos4 + 10), RotateY(323, Punkt_Pos4 + 10), RotateX(323, Punkt_Pos_X3 - 10), RotateY(323, Punkt_Pos_X3 - 10))
@@ -1123,21 +1108,18 @@ Public Class Form1
                 g.DrawLine(New Pen(Color.Red, 1), RotateX(x1, Punkt_Pos_X3 + 3), RotateY(x1, Punkt_Pos_X3 + 3), RotateX(x2, Punkt_Pos_X3 + 3), RotateY(x2, Punkt_Pos_X3 + 3))
 
                 Dim myRectangle10 As New Rectangle(40 - (K_Wert * InvertDEC) - 3, CInt(CamResY / 2) - (K_Wert * InvertDEC) - 3, (K_Wert * InvertDEC * 2) + 6, (K_Wert * InvertDEC * 2) + 6)
-                Dim my10 As Rectangle = myRectangle10
                 Dim myRectangle11 As New Rectangle(40 - (K_Wert * InvertDEC) + 3, CInt(CamResY / 2) - (K_Wert * InvertDEC) + 3, (K_Wert * InvertDEC * 2) - 6, (K_Wert * InvertDEC * 2) - 6)
-                Dim my11 As Rectangle = myRectangle11
                 Dim myRectangle12 As New Rectangle(30, CInt(CamResY / 2) - 10, 20, 20)
-                Dim rec5 As Rectangle = myRectangle12
-                g.DrawEllipse(New Pen(Color.DarkRed, 2), rec5)
-                g.DrawEllipse(New Pen(Color.DarkGreen, 1), my10)
-                g.DrawEllipse(New Pen(Color.DarkGreen, 1), my11)
-                g.DrawLine(New Pen(Color.DarkGreen, 1), 50, CInt(CamResY / 2) - 3, CInt(40 + (K_Wert * InvertDEC)) + 3, CInt(CamResY / 2) - 3)
-                g.DrawLine(New Pen(Color.DarkGreen, 1), 50, CInt(CamResY / 2) + 3, CInt(40 + (K_Wert * InvertDEC)) + 3, CInt(CamResY / 2) + 3)
+                g.DrawEllipse(New Pen(Color.DarkRed, 2), myRectangle12)
+                g.DrawEllipse(New Pen(Color.DarkGreen, 1), myRectangle10)
+                g.DrawEllipse(New Pen(Color.DarkGreen, 1), myRectangle11)
+                g.DrawLine(New Pen(Color.DarkGreen, 1), 50, CInt(CamResY / 2) - 3, 40 + (K_Wert * InvertDEC) + 3, CInt(CamResY / 2) - 3)
+                g.DrawLine(New Pen(Color.DarkGreen, 1), 50, CInt(CamResY / 2) + 3, 40 + (K_Wert * InvertDEC) + 3, CInt(CamResY / 2) + 3)
             End If
         End If
 
-        Me.Analysefenster.Image = CType(bmpScreen2, System.Drawing.Image).Clone
-        CType(bmpScreen2, System.Drawing.Image).Dispose()
+        Me.Analysefenster.Image = bmpScreen2.Clone
+        bmpScreen2.Dispose()
         g.Dispose()
 
     End Sub
@@ -1166,9 +1148,9 @@ Public Class Form1
             Case "MessungLäuft2"
                 Me.TextBox_Info.Text = SprachText(31)
                 If Me.RadioButton_Polhöhe.Checked Then
-                    If CInt(Korr_Mittelwert * InvertDEC) > 0 Then
+                    If Korr_Mittelwert * InvertDEC > 0 Then
                         Me.TextBox_Info.AppendText(SprachText(32))
-                    ElseIf CInt(Korr_Mittelwert * InvertDEC) < 0 Then
+                    ElseIf Korr_Mittelwert * InvertDEC < 0 Then
                         Me.TextBox_Info.AppendText(SprachText(33))
                     End If
                 End If
@@ -1185,9 +1167,9 @@ Public Class Form1
 
             Case "PolhöheKorrektur"
                 Me.TextBox_Info.Text = SprachText(37)
-                If CInt(Korr_Mittelwert * InvertDEC) > 0 Then
+                If Korr_Mittelwert * InvertDEC > 0 Then
                     Me.TextBox_Info.AppendText(SprachText(38))
-                ElseIf CInt(Korr_Mittelwert * InvertDEC) < 0 Then
+                ElseIf Korr_Mittelwert * InvertDEC < 0 Then
                     Me.TextBox_Info.AppendText(SprachText(39))
                 End If
                 Dim Stellenzeiger As Short
@@ -1233,9 +1215,8 @@ Public Class Form1
 
 #End Region
 
-    Private Sub TextBox_Breitengrad_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Breitengrad.Leave
-        Dim b As Double
-        b = Koordinatenparser(Me.TextBox_Breitengrad.Text)
+    Private Sub TextBox_Breitengrad_TextLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Breitengrad.Leave
+        Koordinatenparser(Me.TextBox_Breitengrad.Text)
         ' Eingabe aus Textbox in der Registry abspeichern
         reg_WCS_Config.Close()
         reg_WCS_Config = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\\\\WCS", True)
@@ -1243,8 +1224,7 @@ Public Class Form1
     End Sub
 
     Private Sub TextBox_DEC_Stern_TextLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_DEC_Stern.Leave
-        Dim breite As Double
-        breite = Koordinatenparser(Me.TextBox_DEC_Stern.Text)
+        Koordinatenparser(Me.TextBox_DEC_Stern.Text)
     End Sub
 
 #Region " Grafische Auswertung der Sternmessung "
@@ -1258,9 +1238,9 @@ Public Class Form1
         If CheckBox_Sternanalyse.CheckState Then
             Me.C1Chart3D1.Visible = True
             If CheckBox_3D.CheckState Then
-                C1Chart3D1.ChartArea.View.View3D = CType(0, C1.Win.C1Chart3D.View3DEnum)
+                C1Chart3D1.ChartArea.View.View3D = C1.Win.C1Chart3D.View3DEnum.Surface
             Else
-                C1Chart3D1.ChartArea.View.View3D = CType(2, C1.Win.C1Chart3D.View3DEnum)
+                C1Chart3D1.ChartArea.View.View3D = C1.Win.C1Chart3D.View3DEnum.TopView
             End If
 
             ' Vollbild
@@ -1325,48 +1305,44 @@ Public Class Form1
     End Sub
 
     Public Function RotateX(ByVal x As Integer, ByVal y As Integer) As Integer
-        Dim Theta As Double ' Winkel
+        Dim Radius As Double
         Dim y_tan As Integer
         Dim x_tan As Integer
-        Dim Delta2 As Double
+        Dim Versatz As Double
         y_tan = y - CInt(CamResY / 2)
         x_tan = x - CInt(CamResX / 2)
-        Dim tan As Double
-        Dim delta3 As Double
-        Dim h As Double
+        Dim Winkel As Double
+        Dim Drehwinkel As Double
         ' This rotates the point by CamAlpha about the frame centre (320, 240), in polar form.
         ' Atan only returns -90..90°, so for points left of centre the result is negated, which is
         ' the same as adding 180°. For example, with CamAlpha 0 the point (220, 240) gives radius
         ' 100 and angle 0; cos 0 = 1, negated to -100, so x = 220 again.
-        If x_tan <> 0 Or y_tan <> 0 Then tan = Math.Atan(y_tan / x_tan) ' die Bildmitte bleibt ohne Winkel (0/0)
-        delta3 = tan + CamAlpha
-        Theta = Math.Sqrt((y_tan ^ 2) + (x_tan ^ 2))
-        Delta2 = Theta * Math.Cos(delta3)
+        If x_tan <> 0 Or y_tan <> 0 Then Winkel = Math.Atan(y_tan / x_tan) ' die Bildmitte bleibt ohne Winkel (0/0)
+        Drehwinkel = Winkel + CamAlpha
+        Radius = Math.Sqrt((y_tan ^ 2) + (x_tan ^ 2))
+        Versatz = Radius * Math.Cos(Drehwinkel)
 
-        If (x_tan < 0) Then Delta2 = Delta2 * -1
+        If (x_tan < 0) Then Versatz = Versatz * -1
 
-        h = CInt(CamResX / 2) + Delta2
-        Return CInt(h)
+        Return CInt(CInt(CamResX / 2) + Versatz)
     End Function
 
     Public Function RotateY(ByVal x As Integer, ByVal y As Integer) As Integer
-        Dim Theta As Double ' Winkel
+        Dim Radius As Double
         Dim y_tan As Integer
         Dim x_tan As Integer
-        Dim Delta2 As Double
+        Dim Versatz As Double
         y_tan = y - CInt((CamResY / 2))
         x_tan = x - CInt((CamResX / 2))
-        Dim tan As Double
-        Dim delta3 As Double
-        Dim h As Double
-        If x_tan <> 0 Or y_tan <> 0 Then tan = Math.Atan(y_tan / x_tan) ' die Bildmitte bleibt ohne Winkel (0/0)
-        delta3 = tan + CamAlpha
-        Theta = Math.Sqrt((y_tan ^ 2) + (x_tan ^ 2))
+        Dim Winkel As Double
+        Dim Drehwinkel As Double
+        If x_tan <> 0 Or y_tan <> 0 Then Winkel = Math.Atan(y_tan / x_tan) ' die Bildmitte bleibt ohne Winkel (0/0)
+        Drehwinkel = Winkel + CamAlpha
+        Radius = Math.Sqrt((y_tan ^ 2) + (x_tan ^ 2))
         ' This is the same rotation as RotateX, using the sine for the Y coordinate.
-        Delta2 = Theta * Math.Sin(delta3)
-        If (x_tan < 0) Then Delta2 = Delta2 * -1
-        h = CInt(CamResY / 2) + Delta2
-        Return CInt(h)
+        Versatz = Radius * Math.Sin(Drehwinkel)
+        If (x_tan < 0) Then Versatz = Versatz * -1
+        Return CInt(CInt(CamResY / 2) + Versatz)
     End Function
 
 #End Region
@@ -1374,9 +1350,7 @@ Public Class Form1
 #Region " Kalibrierung starten "
 
     Private Sub btn_calibrate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_calibrate.Click
-        Dim breite2 As Double
-
-        breite2 = Koordinatenparser(Me.TextBox_DEC_Stern.Text)
+        Koordinatenparser(Me.TextBox_DEC_Stern.Text)
 
         Imaging = True
         OpenPreviewWindow()
@@ -1474,7 +1448,7 @@ Public Class Form1
                     g.DrawLine(New Pen(Color.DarkOrange), 0, CInt(CamResY / 2) - 3, CamResX, CInt(CamResY / 2) - 3)
                     g.DrawLine(New Pen(Color.DarkOrange), 0, CInt(CamResY / 2) + 3, CamResX, CInt(CamResY / 2) + 3)
 
-                    Me.Analysefenster.Image = CType(bmpScreen2, System.Drawing.Image).Clone
+                    Me.Analysefenster.Image = bmpScreen2.Clone
                     g.Dispose()
                 End If
             End If
@@ -1569,7 +1543,7 @@ Public Class Form1
         ' In calibration the frame with the band grid is shown on every tick. In normal mode the
         ' image was already set above.
         If CalibrationStep > 0 Then
-            Me.Analysefenster.Image = CType(bmpScreen2, System.Drawing.Image).Clone
+            Me.Analysefenster.Image = bmpScreen2.Clone
         End If
         If g IsNot Nothing Then g.Dispose()
         bmpScreen2.Dispose()
