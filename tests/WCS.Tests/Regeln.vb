@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports Microsoft.Win32
 Imports Xunit
 
-' Die Regeln, auf denen die Aufgaben ruhen.
+' Die Regeln, auf denen die Bedienung ruht.
 Public Class Regeln
 
     Private Shared Function P(ByVal x As Integer, ByVal y As Integer) As Point

@@ -14,15 +14,15 @@ using Xunit;
 
 namespace Imaging.Tests
 {
-    // The imaging control's jobs as WCS and the camera driver use them, on frames each test writes for the stand-in camera.
-    public class CameraJobTests : IDisposable
+    // The imaging control as WCS and the camera driver use it, on frames each test writes for the stand-in camera.
+    public class ImagingControlTests : IDisposable
     {
         private const string Exposure = "{90D5702E-E43B-4366-AAEB-7A7A10B448B4}";
-        private readonly string frames = Path.Combine(Path.GetTempPath(), "camjob-" + Guid.NewGuid().ToString("N"));
-        private readonly string output = Path.Combine(Path.GetTempPath(), "camjob-out-" + Guid.NewGuid().ToString("N"));
+        private readonly string frames = Path.Combine(Path.GetTempPath(), "camera-" + Guid.NewGuid().ToString("N"));
+        private readonly string output = Path.Combine(Path.GetTempPath(), "camera-out-" + Guid.NewGuid().ToString("N"));
         private readonly List<ICImagingControl> controls = new List<ICImagingControl>();
 
-        public CameraJobTests()
+        public ImagingControlTests()
         {
             LicenceHelper.BeginBehindLicenceCheck();
             Directory.CreateDirectory(frames);

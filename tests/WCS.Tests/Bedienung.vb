@@ -4,14 +4,14 @@ Imports System.Windows.Forms
 Imports Microsoft.Win32
 Imports Xunit
 
-' Je Aufgabe ein Test durch Form1, wie das Programm es zusammensetzt.
-Public Class Jobs
+' Die Bedienung des Programms durch Form1, wie das Programm es zusammensetzt.
+Public Class Bedienung
 
     Private Shared Function P(ByVal x As Integer, ByVal y As Integer) As Point
         Return New Point(x, y)
     End Function
 
-    <Fact> Public Sub Job1_Start_GeraetSpracheTestzeitEinstellungen()
+    <Fact> Public Sub Start_GeraetSpracheTestzeitEinstellungen()
         ' Erster Start: kein device.xml -> Gerätedialog; englische Texte; Testzeit-Hinweis; Voreinstellungen
         Lauf(Sub()
                  Bilder(0, P(300, 240))
@@ -57,7 +57,7 @@ Public Class Jobs
         Next
     End Sub
 
-    <Fact> Public Sub Job2_Breitengrad_und_Deklination()
+    <Fact> Public Sub Breitengrad_und_Deklination()
         Lauf(Sub()
                  Bilder(0, P(300, 240))
                  Dim f = Starten()
@@ -77,7 +77,7 @@ Public Class Jobs
              End Sub)
     End Sub
 
-    <Fact> Public Sub Job3_Messung_Stern_Verfolgen()
+    <Fact> Public Sub Messung_Stern_Verfolgen()
         Lauf(Sub()
                  ' Bild 0 vor dem Klick, 1..4 für den Ursprung (Mittel 301/241), dann Drift
                  Bilder(0, P(300, 240), P(302, 243), P(303, 241), P(301, 242), P(299, 239), P(303, 239), P(305, 236), P(305, 236))
@@ -137,7 +137,7 @@ Public Class Jobs
              End Sub)
     End Sub
 
-    <Fact> Public Sub Job4_Korrekturanzeige()
+    <Fact> Public Sub Korrekturanzeige()
         Lauf(Sub()
                  Bilder(0, P(300, 240), P(300, 240), P(300, 235))
                  Schluessel("WCS").SetValue("InvertRA", -1)
@@ -182,7 +182,7 @@ Public Class Jobs
              End Sub)
     End Sub
 
-    <Fact> Public Sub Job5_Kalibrierung()
+    <Fact> Public Sub Kalibrierung()
         Lauf(Sub()
                  Bilder(0, P(100, 200), P(500, 240))
                  Dim f = Starten()
@@ -203,7 +203,7 @@ Public Class Jobs
              End Sub)
     End Sub
 
-    <Fact> Public Sub Job6_Fadenkreuz_Invertiert_3D()
+    <Fact> Public Sub Fadenkreuz_Invertiert_3D()
         Lauf(Sub()
                  Using b = Sternbild(300, 240, True)
                      b.Save(Path.Combine(Ordner, "bilder", "000.png"))
@@ -238,7 +238,7 @@ Public Class Jobs
              End Sub)
     End Sub
 
-    <Fact> Public Sub Job7_Geraet_und_Kameraeinstellung()
+    <Fact> Public Sub Geraet_und_Kameraeinstellung()
         Lauf(Sub()
                  Bilder(0, P(300, 240))
                  Dim f = Starten()
@@ -259,7 +259,7 @@ Public Class Jobs
              End Sub, weiter:=True)
     End Sub
 
-    <Fact> Public Sub Job8_ProgrammInfo_und_Einstellungen()
+    <Fact> Public Sub ProgrammInfo_und_Einstellungen()
         Lauf(Sub()
                  Bilder(0, P(300, 240))
                  Dim f = Starten()
