@@ -48,7 +48,7 @@ namespace DShowLib
     [StructLayout(LayoutKind.Sequential)]
     internal struct FrameTypeInfoArray
     {
-        public std.ab items;
+        public std.FrameTypeInfoVector items;
     }
 
     [StructLayout(LayoutKind.Sequential, CharSet = CharSet.Unicode)]
@@ -61,9 +61,9 @@ namespace DShowLib
 
 namespace std
 {
-    // A growing array of FrameTypeInfo, as Module.qb appends to it.
+    // A growing array of FrameTypeInfo, as Module.AppendFrameType appends to it.
     [StructLayout(LayoutKind.Sequential)]
-    internal unsafe struct ab
+    internal unsafe struct FrameTypeInfoVector
     {
         public DShowLib.FrameTypeInfo* first;
         public int count;
@@ -79,21 +79,21 @@ namespace ctrl
     {
         public int vtbl;
         public int reserved;
-        public bg impl;
-        public bh paramLock;
+        public ImplRoot impl;
+        public LockRoot paramLock;
         public int refCount;
     }
 }
 
 // GCHandle roots of a frame filter and of its parameter lock.
 [StructLayout(LayoutKind.Sequential)]
-internal struct bg
+internal struct ImplRoot
 {
     public int handle;
 }
 
 [StructLayout(LayoutKind.Sequential)]
-internal struct bh
+internal struct LockRoot
 {
     public int handle;
 }
@@ -116,7 +116,7 @@ internal unsafe partial class Module
     }
 
     // Appends a copy of the frame type to the array.
-    internal static void qb(std.ab* arr, DShowLib.FrameTypeInfo* info)
+    internal static void AppendFrameType(std.FrameTypeInfoVector* arr, DShowLib.FrameTypeInfo* info)
     {
         if (arr->count == arr->capacity)
         {

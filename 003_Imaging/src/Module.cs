@@ -14,7 +14,7 @@ internal unsafe partial class Module
             FrameType frameType = pList[i] as FrameType;
             if (frameType != null)
             {
-                qb((std.ab*)arr, frameType.m_pInfo);
+                AppendFrameType((std.FrameTypeInfoVector*)arr, frameType.m_pInfo);
             }
         }
     }
@@ -22,7 +22,7 @@ internal unsafe partial class Module
     public static void AdapterGetSupportedInputTypes(CFrameFilterAdapter* adapter, DShowLib.FrameTypeInfoArray* arr)
     {
         ArrayList types = new ArrayList();
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
         ((FrameFilterImpl)handle.Target).GetSupportedInputTypes(types);
         CopyFrameTypesToArray(types, arr);
     }
@@ -31,7 +31,7 @@ internal unsafe partial class Module
     public static bool AdapterGetTransformOutputTypes(CFrameFilterAdapter* adapter, DShowLib.FrameTypeInfo* in_type, DShowLib.FrameTypeInfoArray* out_types)
     {
         ArrayList types = new ArrayList();
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
         if (((FrameFilterImpl)handle.Target).GetTransformOutputTypes(new FrameType(in_type), types))
         {
             CopyFrameTypesToArray(types, out_types);
@@ -45,7 +45,7 @@ internal unsafe partial class Module
     {
         FrameImpl srcFrame = new FrameImpl(src);
         FrameImpl destFrame = new FrameImpl(dest);
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
         bool result = ((FrameFilterImpl)handle.Target).Transform(srcFrame, destFrame);
         srcFrame.invalidate();
         destFrame.invalidate();
@@ -54,42 +54,42 @@ internal unsafe partial class Module
 
     public static void AdapterNotifyStart(CFrameFilterAdapter* adapter, DShowLib.FrameTypeInfo* in_type, DShowLib.FrameTypeInfo* out_type)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
         ((FrameFilterImpl)handle.Target).NotifyStart(new FrameType(in_type), new FrameType(out_type));
     }
 
     public static void AdapterNotifyStop(CFrameFilterAdapter* adapter)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
         ((FrameFilterImpl)handle.Target).NotifyStop();
     }
 
     public static uint AdapterAddRef(CFrameFilterAdapter* adapter)
     {
-        return (uint)InterlockedIncrement((int*)((byte*)adapter + 16));
+        return (uint)InterlockedIncrement(&adapter->refCount);
     }
 
     [return: MarshalAs(UnmanagedType.U1)]
     public static bool AdapterHasDialog(CFrameFilterAdapter* adapter)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
         return ((FrameFilterImpl)handle.Target).HasDialog();
     }
 
     public static void AdapterGetFilterInfo(CFrameFilterAdapter* adapter, DShowLib.FilterInfo* pInfo)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
         Type filterType = handle.Target.GetType();
         object[] attributes = filterType.GetCustomAttributes(typeof(FilterInfoAttribute), false);
         if (attributes.Length > 0)
         {
-            Util.CopySystemStringToBuffer((attributes[0] as FilterInfoAttribute).Name, (ushort*)pInfo, 30u);
+            Util.CopySystemStringToBuffer((attributes[0] as FilterInfoAttribute).Name, (ushort*)pInfo->name, 30u);
         }
         else
         {
-            Util.CopySystemStringToBuffer(filterType.Name, (ushort*)pInfo, 30u);
+            Util.CopySystemStringToBuffer(filterType.Name, (ushort*)pInfo->name, 30u);
         }
-        Util.CopySystemStringToBuffer(filterType.Assembly.GetName().Name, (ushort*)((byte*)pInfo + 60), 260u);
+        Util.CopySystemStringToBuffer(filterType.Assembly.GetName().Name, (ushort*)pInfo->module, 260u);
     }
 
     public static void AdapterSetModule(CFrameFilterAdapter* adapter, ushort* module)
@@ -98,18 +98,18 @@ internal unsafe partial class Module
 
     public static void AdapterLockParams(CFrameFilterAdapter* adapter)
     {
-        GetLockTarget((bh*)((byte*)adapter + 12)).WaitOne();
+        GetLockTarget(&adapter->paramLock).WaitOne();
     }
 
     public static void AdapterUnlockParams(CFrameFilterAdapter* adapter)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 12)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->paramLock.handle));
         ((Mutex)handle.Target).ReleaseMutex();
     }
 
     public static int AdapterSetDataParam(CFrameFilterAdapter* adapter, ushort* name, void* pData, uint length)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
         FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
         for (int i = 0; i < impl.m_DataParams.Count; i++)
         {
@@ -131,7 +131,7 @@ internal unsafe partial class Module
 
     public static int AdapterGetDataParamLength(CFrameFilterAdapter* adapter, ushort* name, uint* length)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
         FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
         for (int i = 0; i < impl.m_DataParams.Count; i++)
         {
@@ -148,7 +148,7 @@ internal unsafe partial class Module
 
     public static int AdapterGetDataParam(CFrameFilterAdapter* adapter, ushort* name, void* pData, uint* length)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)((byte*)adapter + 8)));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
         FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
         for (int i = 0; i < impl.m_DataParams.Count; i++)
         {
@@ -171,49 +171,49 @@ internal unsafe partial class Module
         return 1;
     }
 
-    public static bg* CreateImplRoot(bg* root, FrameFilterImpl impl)
+    public static ImplRoot* CreateImplRoot(ImplRoot* root, FrameFilterImpl impl)
     {
         GCHandle handle = GCHandle.Alloc(impl);
-        *(int*)root = GCHandle.ToIntPtr(handle).ToInt32();
+        root->handle = GCHandle.ToIntPtr(handle).ToInt32();
         return root;
     }
 
-    public static void FreeImplRoot(bg* root)
+    public static void FreeImplRoot(ImplRoot* root)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)root));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(root->handle));
         handle.Free();
-        *(int*)root = 0;
+        root->handle = 0;
     }
 
-    public static FrameFilterImpl GetImplTarget(bg* root)
+    public static FrameFilterImpl GetImplTarget(ImplRoot* root)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)root));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(root->handle));
         return (FrameFilterImpl)handle.Target;
     }
 
-    public static bh* CreateLockRoot(bh* root, Mutex paramLock)
+    public static LockRoot* CreateLockRoot(LockRoot* root, Mutex paramLock)
     {
         GCHandle handle = GCHandle.Alloc(paramLock);
-        *(int*)root = GCHandle.ToIntPtr(handle).ToInt32();
+        root->handle = GCHandle.ToIntPtr(handle).ToInt32();
         return root;
     }
 
-    public static void FreeLockRoot(bh* root)
+    public static void FreeLockRoot(LockRoot* root)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)root));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(root->handle));
         handle.Free();
-        *(int*)root = 0;
+        root->handle = 0;
     }
 
-    public static Mutex GetLock(bh* root)
+    public static Mutex GetLock(LockRoot* root)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)root));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(root->handle));
         return (Mutex)handle.Target;
     }
 
-    public static Mutex GetLockTarget(bh* root)
+    public static Mutex GetLockTarget(LockRoot* root)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(*(int*)root));
+        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(root->handle));
         return (Mutex)handle.Target;
     }
 }

@@ -75,8 +75,7 @@ namespace BRARERIX.Imaging.VCDHelpers
 
 		public static VCDSimpleProperty GetSimplePropertyContainer( ICImagingControl3.VCDPropertyItems props)
         {
-			VCDSimpleProperty ret = new VCDSimpleProperty( props );
-            return ret;
+			return new VCDSimpleProperty( props );
         }
     }
 

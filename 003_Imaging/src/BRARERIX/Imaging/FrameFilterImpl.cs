@@ -9,7 +9,7 @@ namespace BRARERIX.Imaging
         public delegate void SetBoolParam(bool value);
         public delegate void SetFloatParam(float value);
         public delegate void SetStringParam(string value);
-        public delegate void SetDataParam(byte[] __unnamed000);
+        public delegate void SetDataParam(byte[] value);
 
         public delegate int GetIntParam();
         public delegate bool GetBoolParam();

@@ -96,8 +96,7 @@ namespace BRARERIX.Imaging
         { 
             get
             {
-                Guid res = Util.SystemGuidFromWinGUID(m_pInfo);
-                return res;
+                return Util.SystemGuidFromWinGUID(m_pInfo);
             } 
         }
 
