@@ -100,14 +100,14 @@ namespace BRARERIX.Imaging
 
             internal MouseEventArgs(int b, int s, int x, int y)
             {
-                this.Button = (MouseButtons)0;
+                this.Button = MouseButtons.None;
                 if ((b & 1) != 0)
                     this.Button |= MouseButtons.Left;
                 if ((b & 2) != 0)
                     this.Button |= MouseButtons.Right;
                 if ((b & 4) != 0)
                     this.Button |= MouseButtons.Middle;
-                this.ModifierKeys = (Keys)0;
+                this.ModifierKeys = Keys.None;
                 if ((s & 1) != 0)
                     this.ModifierKeys |= Keys.Shift;
                 if ((s & 2) != 0)
@@ -370,10 +370,10 @@ namespace BRARERIX.Imaging
         [Browsable(false)]
         public Device[] Devices {
             get {
-                Device[] d = new Device[((ICImagingControl3.IDevices)this.axICImagingControl1.Devices).Count];
-                for(int i = 1; i<= ((ICImagingControl3.IDevices)this.axICImagingControl1.Devices).Count;i++)
+                Device[] d = new Device[this.axICImagingControl1.Devices.Count];
+                for(int i = 1; i<= this.axICImagingControl1.Devices.Count;i++)
                 {
-                    d[i - 1] = new Device(((ICImagingControl3.IDevices)this.axICImagingControl1.Devices)[i]);
+                    d[i - 1] = new Device(this.axICImagingControl1.Devices[i]);
                 }
                 return d;
             }
@@ -547,10 +547,10 @@ namespace BRARERIX.Imaging
         public AviCompressor[] AviCompressors
         {
             get {
-                AviCompressor[] arr = new AviCompressor[((ICImagingControl3.IAviCompressors)this.axICImagingControl1.AviCompressors).Count];
-                for (int i = 1; i <= ((ICImagingControl3.IAviCompressors)this.axICImagingControl1.AviCompressors).Count; i++)
+                AviCompressor[] arr = new AviCompressor[this.axICImagingControl1.AviCompressors.Count];
+                for (int i = 1; i <= this.axICImagingControl1.AviCompressors.Count; i++)
                 {
-                    arr[i - 1] = new AviCompressor(((ICImagingControl3.IAviCompressors)this.axICImagingControl1.AviCompressors)[i]);
+                    arr[i - 1] = new AviCompressor(this.axICImagingControl1.AviCompressors[i]);
                 }
                 return arr;
             }
@@ -633,9 +633,9 @@ namespace BRARERIX.Imaging
         public float[] DeviceFrameRates {
             get {
                 try {
-                    float[] res = new float[((ICImagingControl3.IDeviceFrameRates)this.axICImagingControl1.DeviceFrameRates).Count];
-                    for (int i = 1; i <= ((ICImagingControl3.IDeviceFrameRates)this.axICImagingControl1.DeviceFrameRates).Count; i++) {
-                        res[i - 1] = ((ICImagingControl3.IDeviceFrameRates)this.axICImagingControl1.DeviceFrameRates)[i];
+                    float[] res = new float[this.axICImagingControl1.DeviceFrameRates.Count];
+                    for (int i = 1; i <= this.axICImagingControl1.DeviceFrameRates.Count; i++) {
+                        res[i - 1] = this.axICImagingControl1.DeviceFrameRates[i];
                     }
                     return res;
                 }
@@ -719,10 +719,10 @@ namespace BRARERIX.Imaging
             get {
                 try
                 {
-                    InputChannel[] arr = new InputChannel[((ICImagingControl3.IInputChannels)this.axICImagingControl1.InputChannels).Count];
-                    for (int i = 1; i <= ((ICImagingControl3.IInputChannels)this.axICImagingControl1.InputChannels).Count; i++)
+                    InputChannel[] arr = new InputChannel[this.axICImagingControl1.InputChannels.Count];
+                    for (int i = 1; i <= this.axICImagingControl1.InputChannels.Count; i++)
                     {
-                        arr[i - 1] = new InputChannel(((ICImagingControl3.IInputChannels)this.axICImagingControl1.InputChannels)[i]);
+                        arr[i - 1] = new InputChannel(this.axICImagingControl1.InputChannels[i]);
                     }
                     return arr;
                 }
@@ -811,10 +811,10 @@ namespace BRARERIX.Imaging
             get {
                 try
                 {
-                    VideoNorm[] arr = new VideoNorm[((ICImagingControl3.IVideoNorms)this.axICImagingControl1.VideoNorms).Count];
-                    for (int i = 1; i <= ((ICImagingControl3.IVideoNorms)this.axICImagingControl1.VideoNorms).Count; i++)
+                    VideoNorm[] arr = new VideoNorm[this.axICImagingControl1.VideoNorms.Count];
+                    for (int i = 1; i <= this.axICImagingControl1.VideoNorms.Count; i++)
                     {
-                        arr[i - 1] = new VideoNorm(((ICImagingControl3.IVideoNorms)this.axICImagingControl1.VideoNorms)[i]);
+                        arr[i - 1] = new VideoNorm(this.axICImagingControl1.VideoNorms[i]);
                     }
                     return arr;
                 }
@@ -879,10 +879,10 @@ namespace BRARERIX.Imaging
             get {
                 try
                 {
-                    VideoFormat[] arr = new VideoFormat[((ICImagingControl3.IVideoFormats)this.axICImagingControl1.VideoFormats).Count];
-                    for (int i = 1; i <= ((ICImagingControl3.IVideoFormats)this.axICImagingControl1.VideoFormats).Count; i++)
+                    VideoFormat[] arr = new VideoFormat[this.axICImagingControl1.VideoFormats.Count];
+                    for (int i = 1; i <= this.axICImagingControl1.VideoFormats.Count; i++)
                     {
-                        arr[i - 1] = new VideoFormat(((ICImagingControl3.IVideoFormats)this.axICImagingControl1.VideoFormats)[i]);
+                        arr[i - 1] = new VideoFormat(this.axICImagingControl1.VideoFormats[i]);
                     }
                     return arr;
                 }
@@ -902,10 +902,10 @@ namespace BRARERIX.Imaging
         {
             try
             {
-                ImageBuffer[] ImageBufArr = new ImageBuffer[((ICImagingControl3.IImageBuffers)this.axICImagingControl1.ImageBuffers).Count];
-                for (int i = 1; i <= ((ICImagingControl3.IImageBuffers)this.axICImagingControl1.ImageBuffers).Count; i++)
+                ImageBuffer[] ImageBufArr = new ImageBuffer[this.axICImagingControl1.ImageBuffers.Count];
+                for (int i = 1; i <= this.axICImagingControl1.ImageBuffers.Count; i++)
                 {
-                    ImageBufArr[i - 1] = new ImageBuffer(((ICImagingControl3.IImageBuffers)this.axICImagingControl1.ImageBuffers)[i]);
+                    ImageBufArr[i - 1] = new ImageBuffer(this.axICImagingControl1.ImageBuffers[i]);
                 }
                 return ImageBufArr;
             }
@@ -931,10 +931,10 @@ namespace BRARERIX.Imaging
                     if (_ImageBufferCache != null)
                         return _ImageBufferCache;
 
-                    ImageBuffer[] ImageBufArr = new ImageBuffer[((ICImagingControl3.IImageBuffers)this.axICImagingControl1.ImageBuffers).Count];
-                    for (int i = 1; i <= ((ICImagingControl3.IImageBuffers)this.axICImagingControl1.ImageBuffers).Count; i++)
+                    ImageBuffer[] ImageBufArr = new ImageBuffer[this.axICImagingControl1.ImageBuffers.Count];
+                    for (int i = 1; i <= this.axICImagingControl1.ImageBuffers.Count; i++)
                     {
-                        ImageBufArr[i - 1] = new ImageBuffer(((ICImagingControl3.IImageBuffers)this.axICImagingControl1.ImageBuffers)[i]);
+                        ImageBufArr[i - 1] = new ImageBuffer(this.axICImagingControl1.ImageBuffers[i]);
                     }
                     return ImageBufArr;
                 }
@@ -1042,17 +1042,17 @@ namespace BRARERIX.Imaging
         public ImageBuffer ImageActiveBuffer
         {
             get {
-                int offset = 0;
+                int currentIndex = 0;
                 try
                 {
-                    offset = ((ICImagingControl3.IImageBuffers)this.axICImagingControl1.ImageBuffers).CurrentIndex;
+                    currentIndex = this.axICImagingControl1.ImageBuffers.CurrentIndex;
                 }
                 catch (COMException ex)
                 {
                     throw new ICException(ex);
                 }
                 ImageBuffer[] buffers = this.ImageBuffers;
-                return buffers[offset - 1];
+                return buffers[currentIndex - 1];
             }
         }
         /// Specifies the timeout of snapping to memory. Default is Timeout.Infinite
@@ -2229,9 +2229,9 @@ namespace BRARERIX.Imaging
             get
             {
                 ArrayList infos = new ArrayList();
-                for (int i = 1; i <= ((ICImagingControl3.IFrameFilterInfos)this.axICImagingControl1.FrameFilterInfos).Count; ++i)
+                for (int i = 1; i <= this.axICImagingControl1.FrameFilterInfos.Count; ++i)
                 {
-                    infos.Add(new OCXFrameFilterInfo(((ICImagingControl3.IFrameFilterInfos)this.axICImagingControl1.FrameFilterInfos)[i]));
+                    infos.Add(new OCXFrameFilterInfo(this.axICImagingControl1.FrameFilterInfos[i]));
                 }
                 Assembly caller = Assembly.GetEntryAssembly();
 
@@ -2438,10 +2438,10 @@ namespace BRARERIX.Imaging
         /// Returns a list of all available MediaStream objects.
         public MediaStreamContainer[] MediaStreamContainers {
             get {
-                MediaStreamContainer[] containers = new MediaStreamContainer[((ICImagingControl3.IMediaStreamContainers)this.axICImagingControl1.MediaStreamContainers).Count];
-                for (int i = 1; i <= ((ICImagingControl3.IMediaStreamContainers)this.axICImagingControl1.MediaStreamContainers).Count; i++)
+                MediaStreamContainer[] containers = new MediaStreamContainer[this.axICImagingControl1.MediaStreamContainers.Count];
+                for (int i = 1; i <= this.axICImagingControl1.MediaStreamContainers.Count; i++)
                 {
-                    containers[i - 1] = new MediaStreamContainer(((ICImagingControl3.IMediaStreamContainers)this.axICImagingControl1.MediaStreamContainers)[i]);
+                    containers[i - 1] = new MediaStreamContainer(this.axICImagingControl1.MediaStreamContainers[i]);
                 }
                 return containers;
             }

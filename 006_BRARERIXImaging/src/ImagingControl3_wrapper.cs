@@ -333,18 +333,18 @@ namespace BRARERIX.Imaging{
 	public class InputChannel
 	{
 		private ICImagingControl3.InputChannel m_InputChannel;
-		internal InputChannel(ICImagingControl3.InputChannel dev)
+		internal InputChannel(ICImagingControl3.InputChannel channel)
 		{
-			m_InputChannel = dev;
+			m_InputChannel = channel;
 		}
 		public string Name
 		{
 			get { return m_InputChannel.Name; }
 		}
 
-		public static implicit operator string(InputChannel dev)
+		public static implicit operator string(InputChannel channel)
 		{
-			return dev.Name;
+			return channel.Name;
 		}
 
 		public override string ToString()
@@ -357,18 +357,18 @@ namespace BRARERIX.Imaging{
 	public class VideoNorm
 	{
 		private ICImagingControl3.VideoNorm m_VideoNorm;
-		internal VideoNorm(ICImagingControl3.VideoNorm dev)
+		internal VideoNorm(ICImagingControl3.VideoNorm norm)
 		{
-			m_VideoNorm = dev;
+			m_VideoNorm = norm;
 		}
 		public string Name
 		{
 			get { return m_VideoNorm.Name; }
 		}
 
-		public static implicit operator string(VideoNorm dev)
+		public static implicit operator string(VideoNorm norm)
 		{
-			return dev.Name;
+			return norm.Name;
 		}
 		public override string ToString()
 		{
@@ -379,9 +379,9 @@ namespace BRARERIX.Imaging{
 	public class VideoFormat
 	{
 		private ICImagingControl3.VideoFormat m_VideoFormat;
-		internal VideoFormat(ICImagingControl3.VideoFormat dev)
+		internal VideoFormat(ICImagingControl3.VideoFormat format)
 		{
-			m_VideoFormat = dev;
+			m_VideoFormat = format;
 		}
 		public string Name
 		{
@@ -403,9 +403,9 @@ namespace BRARERIX.Imaging{
 			get { return m_VideoFormat.BitsPerPixel; }
 		}
 
-		public static implicit operator string(VideoFormat dev)
+		public static implicit operator string(VideoFormat format)
 		{
-			return dev.Name;
+			return format.Name;
 		}
 		public override string ToString()
 		{
@@ -676,8 +676,7 @@ namespace BRARERIX.Imaging{
 														   LineIndex, 
 														   "LineIndex >= Lines");
 				}
-				byte data = *(byte*)(m_pData + ByteIndex + LineIndex * m_BytePerLine);
-				return data;
+				return *(m_pData + ByteIndex + LineIndex * m_BytePerLine);
 			}
 			set
 			{
@@ -694,7 +693,7 @@ namespace BRARERIX.Imaging{
 						LineIndex, 
 						"LineIndex >= Lines");
 				}
-				*(byte*)(m_pData + ByteIndex + LineIndex * m_BytePerLine) = value;
+				*(m_pData + ByteIndex + LineIndex * m_BytePerLine) = value;
 			}
 		}
 
@@ -708,8 +707,7 @@ namespace BRARERIX.Imaging{
 															ByteIndex, 
 															"ByteIndex >= PixelPerLine * BytePerPixel * Lines");
 				}
-				byte data = m_pData[ByteIndex];
-				return data;
+				return m_pData[ByteIndex];
 			}
 			set
 			{
@@ -762,9 +760,9 @@ namespace BRARERIX.Imaging{
 	public class OverlayBitmap
 	{
 		private ICImagingControl3.OverlayBitmap m_OverlayBitmap;
-		internal OverlayBitmap(ICImagingControl3.OverlayBitmap buf)
+		internal OverlayBitmap(ICImagingControl3.OverlayBitmap overlay)
 		{
-			m_OverlayBitmap = buf;
+			m_OverlayBitmap = overlay;
 		}
 
 		/// <summary>
@@ -902,7 +900,7 @@ namespace BRARERIX.Imaging{
 			get
 			{
 				stdole.IFont font = m_OverlayBitmap.Font;
-				FontStyle fs = (FontStyle)0;
+				FontStyle fs = FontStyle.Regular;
 				if(font.Bold)
 					fs |= FontStyle.Bold;
 				if(font.Italic)
@@ -921,7 +919,7 @@ namespace BRARERIX.Imaging{
 			{
 				stdole.StdFont stdfont = (stdole.StdFont)new stdole.StdFontClass();
 				stdfont.Bold = value.Bold;
-				stdfont.Charset	= (short)value.GdiCharSet;
+				stdfont.Charset	= value.GdiCharSet;
 				stdfont.Italic = value.Italic;
 				stdfont.Name = value.Name;
 				stdfont.Size = (decimal)value.SizeInPoints;
