@@ -285,7 +285,7 @@ namespace ICImagingControl3
         [DispId(1)]
         bool SinkModeRunning { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] get; [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] set; }
 
-        [DispId(2), TypeLibFunc((short)0x40)]
+        [DispId(2), TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void Attach(
             [In] IntPtr pAttachTarget);
@@ -294,7 +294,7 @@ namespace ICImagingControl3
     [ComImport(), Guid("E0110BE7-EBF0-4612-B2F8-817194557E18"), TypeLibType((short)0x1040), DefaultMember("SinkType")]
     public interface IMediaStreamSink : IBaseSink
     {
-        [DispId(2), TypeLibFunc((short)0x40)]
+        [DispId(2), TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         new void Attach(
             [In] IntPtr pAttachTarget);

@@ -242,12 +242,12 @@ namespace ICImagingControl3
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void Update();
 
-        [DispId(5), TypeLibFunc((short)0x40)]
+        [DispId(5), TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void Save(
             [MarshalAs(UnmanagedType.BStr)] ref string pXmlStr);
 
-        [DispId(6), TypeLibFunc((short)0x40)]
+        [DispId(6), TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void Load(
             [MarshalAs(UnmanagedType.BStr)] string dataStr);
@@ -263,7 +263,7 @@ namespace ICImagingControl3
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType = "System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
         new System.Collections.IEnumerator GetEnumerator();
 
-        [DispId(2), TypeLibFunc((short)0x40)]
+        [DispId(2), TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void Add(
             [In, MarshalAs(UnmanagedType.Interface)] VCDPropertyItem pItem);
@@ -479,12 +479,12 @@ namespace ICImagingControl3
     [ComImport(), ClassInterface(ClassInterfaceType.None), Guid("E0110BE7-EBF0-4612-B2F8-817194557E19"), ComConversionLoss, TypeLibType((short)2), DefaultMember("SinkType")]
     public class MediaStreamSinkClass : IMediaStreamSink, MediaStreamSink, IBaseSink
     {
-        [TypeLibFunc((short)0x40)]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [DispId(2)]
         public virtual extern void Attach([In] IntPtr pAttachTarget);
 
-        [TypeLibFunc((short)0x40)]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         extern void IBaseSink.Attach([In] IntPtr pAttachTarget);
 

@@ -1,5 +1,5 @@
 namespace ICImagingControl3 {
-    [System.Runtime.InteropServices.ClassInterfaceAttribute((System.Runtime.InteropServices.ClassInterfaceType)0)]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     public sealed class _IICImagingControlEvents_SinkHelper : _IICImagingControlEvents {
         public _IICImagingControlEvents_OverlayUpdateEventHandler m_OverlayUpdateDelegate;
         
@@ -62,34 +62,34 @@ namespace ICImagingControl3 {
         }
         
         public void MouseMove(
-                    int x, 
-                    int y, 
-                    short button, 
-                    short shift) {
+                    int button, 
+                    int shift, 
+                    short xPos, 
+                    short yPos) {
             if ((m_MouseMoveDelegate != null)) {
-                m_MouseMoveDelegate(x, y, button, shift);
+                m_MouseMoveDelegate(button, shift, xPos, yPos);
                 return;
             }
         }
         
         public void MouseUp(
-                    int x, 
-                    int y, 
-                    short button, 
-                    short shift) {
+                    int button, 
+                    int shift, 
+                    short xPos, 
+                    short yPos) {
             if ((m_MouseUpDelegate != null)) {
-                m_MouseUpDelegate(x, y, button, shift);
+                m_MouseUpDelegate(button, shift, xPos, yPos);
                 return;
             }
         }
         
         public void MouseDown(
-                    int x, 
-                    int y, 
-                    short button, 
-                    short shift) {
+                    int button, 
+                    int shift, 
+                    short xPos, 
+                    short yPos) {
             if ((m_MouseDownDelegate != null)) {
-                m_MouseDownDelegate(x, y, button, shift);
+                m_MouseDownDelegate(button, shift, xPos, yPos);
                 return;
             }
         }
@@ -118,7 +118,7 @@ namespace ICImagingControl3 {
     
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.GuidAttribute("E0110BE7-EBF0-4612-B2F8-817194557E0F")]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class AviCompressorClass : IAviCompressor, AviCompressor {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -164,7 +164,7 @@ namespace ICImagingControl3 {
     
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.GuidAttribute("E0110BE7-EBF0-4612-B2F8-817194557E11")]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class AviCompressorsClass : IAviCompressors, AviCompressors, System.Collections.IEnumerable {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -192,7 +192,7 @@ namespace ICImagingControl3 {
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.GuidAttribute("E0110BE7-EBF0-4612-B2F8-817194557F01")]
     public class BSTRCollectionClass : IBSTRCollection, BSTRCollection, System.Collections.IEnumerable {
         
@@ -209,14 +209,14 @@ namespace ICImagingControl3 {
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.GuidAttribute("99B44937-BFE0-4083-ADA1-BE703F4B8E2A")]
     [System.Runtime.InteropServices.ComConversionLossAttribute()]
     [System.Reflection.DefaultMemberAttribute("SinkType")]
     public class BaseSinkClass : IBaseSink, BaseSink {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)(64)))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.InteropServices.DispIdAttribute(2)]
         public virtual extern void Attach([System.Runtime.InteropServices.InAttribute()] System.IntPtr pAttachTarget);
         
@@ -268,7 +268,7 @@ namespace ICImagingControl3 {
     
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.GuidAttribute("E0110BE7-EBF0-4612-B2F8-817194557DFF")]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class DeviceClass : IDevice, Device {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -285,7 +285,7 @@ namespace ICImagingControl3 {
     
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.GuidAttribute("E0110BE7-EBF0-4612-B2F8-817194557E13")]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class DeviceFrameRatesClass : IDeviceFrameRates, DeviceFrameRates, System.Collections.IEnumerable {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -313,7 +313,7 @@ namespace ICImagingControl3 {
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(((short)(0)))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.GuidAttribute("E0110BE7-EBF0-4612-B2F8-817194557E01")]
     public class DevicesClass : IDevices, Devices, System.Collections.IEnumerable {
         
