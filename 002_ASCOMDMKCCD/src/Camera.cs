@@ -33,7 +33,7 @@ namespace ASCOM.DMKCCD
 
         // Camera Coordinates
         private BRARERIX.Imaging.ICImagingControl icImagingControl1;
-        private ICImagingControl3.VCDAbsoluteValueProperty AbsoluteValues;
+        private ICImagingControl3.VCDAbsoluteValueProperty ExposureValue;
         private ICImagingControl3.VCDSwitchProperty ExposureAuto;
 
         int top, left, height, width;
@@ -55,7 +55,7 @@ namespace ASCOM.DMKCCD
 
         static Camera camInstance = null;
 
-        Thread t;
+        Thread exposureThread;
 
         private bool DEBUG = false;
 
@@ -187,7 +187,7 @@ namespace ASCOM.DMKCCD
             {
                 doLog("CameraXSize");
                 doLog("Width:" + icImagingControl1.ImageWidth);
-                return (int)icImagingControl1.ImageWidth;
+                return icImagingControl1.ImageWidth;
             }
         }
 
@@ -200,7 +200,7 @@ namespace ASCOM.DMKCCD
             get {
                 doLog("CameraYSize");
                 doLog("Height:" + icImagingControl1.ImageHeight);
-                return (int)icImagingControl1.ImageHeight;
+                return icImagingControl1.ImageHeight;
             }
         }
 
@@ -343,7 +343,7 @@ namespace ASCOM.DMKCCD
                     icImagingControl1.LiveShowLastBuffer = false;
                     doLog("ColorFormat" + icImagingControl1.MemoryCurrentGrabberColorformat);
                     doLog("VideoFormat" + icImagingControl1.VideoFormat);
-                    doLog("MemoryPixelFormat" + (System.Drawing.Imaging.PixelFormat)icImagingControl1.MemoryPixelFormat);
+                    doLog("MemoryPixelFormat" + icImagingControl1.MemoryPixelFormat);
                     icImagingControl1.MemoryCurrentGrabberColorformat = BRARERIX.Imaging.ICImagingControlColorformats.ICY8;
                     icImagingControl1.LiveStart();
                     propertiesForm.InitSliders();
@@ -456,9 +456,9 @@ namespace ASCOM.DMKCCD
             get
             {
                 try { 
-                t = null;
+                exposureThread = null;
                 ImgBuffer = icImagingControl1.ImageActiveBuffer;
-                int bytesPerLine = (ImgBuffer.BitsPerPixel) / 8 * (int)this.NumX;
+                int bytesPerLine = ImgBuffer.BitsPerPixel / 8 * this.NumX;
 
                 this.imageArray = new int[NumX, NumY];
                 doLog("Bytes Per Line" + bytesPerLine);
@@ -562,8 +562,7 @@ namespace ASCOM.DMKCCD
         public int MaxADU
         {
             get {
-                int maxVal = 255;
-                return maxVal;
+                return 255;
             }
         }
 
@@ -610,7 +609,7 @@ namespace ASCOM.DMKCCD
         public double PixelSizeX
         {
             get { doLog("PixelSizeX");
-                    return (double)pixelsizex;
+                    return pixelsizex;
                 
             }
         }
@@ -618,7 +617,7 @@ namespace ASCOM.DMKCCD
         {
             get { doLog("PixelSizeY");
                 
-                    return (double)pixelsizey;
+                    return pixelsizey;
                 
             }
         }
@@ -666,7 +665,6 @@ namespace ASCOM.DMKCCD
             camExposing = true;
             TimeSpan elapsed = stopTime - startTime;
             TimeSpan expTime = TimeSpan.FromSeconds(this.Duration);
-            int seconds = (int)(elapsed.Seconds);
             while (expTime > elapsed && camExposing)
             {
                 elapsed = stopTime - startTime;
@@ -696,15 +694,15 @@ namespace ASCOM.DMKCCD
 
             doLog("StartExposure:: Set Duration");
 
-                AbsoluteValues = (VCDAbsoluteValueProperty)icImagingControl1.VCDPropertyItems.
-                    FindInterface("{90D5702E-E43B-4366-AAEB-7A7A10B448B4}:" +
-                    "{B57D3000-0AC6-4819-A609-272A33140ACA}:{99B44940-BFE1-4083-ADA1-BE703F4B8E08}");
+                ExposureValue = (VCDAbsoluteValueProperty)icImagingControl1.VCDPropertyItems.
+                    FindInterface(VCDIDs.VCDID_Exposure + ":" +
+                    VCDIDs.VCDElement_Value + ":" + VCDIDs.VCDInterface_AbsoluteValue);
                 ExposureAuto = (VCDSwitchProperty)icImagingControl1.VCDPropertyItems.
-                    FindInterface("{90D5702E-E43B-4366-AAEB-7A7A10B448B4}:" +
-                    "{B57D3001-0AC6-4819-A609-272A33140ACA}:{99B44940-BFE1-4083-ADA1-BE703F4B8E04}");
+                    FindInterface(VCDIDs.VCDID_Exposure + ":" +
+                    VCDIDs.VCDElement_Auto + ":" + VCDIDs.VCDInterface_Switch);
                 icImagingControl1.MemoryCurrentGrabberColorformat = BRARERIX.Imaging.ICImagingControlColorformats.ICY8;
 
-                AbsoluteValues.Value = Duration;
+                ExposureValue.Value = Duration;
 
                 //Apply the settings to the imaging device.
                 //
@@ -722,8 +720,8 @@ namespace ASCOM.DMKCCD
             doLog("StartExposure:: Start Exposure");
             startTime = System.DateTime.Now;
             camExposing = true;
-            t = new Thread(new ThreadStart(ThreadProc));
-            t.Start();
+            exposureThread = new Thread(new ThreadStart(ThreadProc));
+            exposureThread.Start();
             
         }
 
@@ -766,8 +764,8 @@ namespace ASCOM.DMKCCD
                 propertiesForm.Enabled = true;
             camExposing = false;
             // the exposure thread snaps at once: the image is ready when this returns
-            if (t != null)
-                t.Join();
+            if (exposureThread != null)
+                exposureThread.Join();
         }
 
         #endregion
