@@ -22,8 +22,7 @@ internal unsafe partial class Module
     public static void AdapterGetSupportedInputTypes(CFrameFilterAdapter* adapter, DShowLib.FrameTypeInfoArray* arr)
     {
         ArrayList types = new ArrayList();
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
-        ((FrameFilterImpl)handle.Target).GetSupportedInputTypes(types);
+        GetImplTarget(&adapter->impl).GetSupportedInputTypes(types);
         CopyFrameTypesToArray(types, arr);
     }
 
@@ -31,8 +30,7 @@ internal unsafe partial class Module
     public static bool AdapterGetTransformOutputTypes(CFrameFilterAdapter* adapter, DShowLib.FrameTypeInfo* in_type, DShowLib.FrameTypeInfoArray* out_types)
     {
         ArrayList types = new ArrayList();
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
-        if (((FrameFilterImpl)handle.Target).GetTransformOutputTypes(new FrameType(in_type), types))
+        if (GetImplTarget(&adapter->impl).GetTransformOutputTypes(new FrameType(in_type), types))
         {
             CopyFrameTypesToArray(types, out_types);
             return true;
@@ -45,8 +43,7 @@ internal unsafe partial class Module
     {
         FrameImpl srcFrame = new FrameImpl(src);
         FrameImpl destFrame = new FrameImpl(dest);
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
-        bool result = ((FrameFilterImpl)handle.Target).Transform(srcFrame, destFrame);
+        bool result = GetImplTarget(&adapter->impl).Transform(srcFrame, destFrame);
         srcFrame.invalidate();
         destFrame.invalidate();
         return result;
@@ -54,14 +51,12 @@ internal unsafe partial class Module
 
     public static void AdapterNotifyStart(CFrameFilterAdapter* adapter, DShowLib.FrameTypeInfo* in_type, DShowLib.FrameTypeInfo* out_type)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
-        ((FrameFilterImpl)handle.Target).NotifyStart(new FrameType(in_type), new FrameType(out_type));
+        GetImplTarget(&adapter->impl).NotifyStart(new FrameType(in_type), new FrameType(out_type));
     }
 
     public static void AdapterNotifyStop(CFrameFilterAdapter* adapter)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
-        ((FrameFilterImpl)handle.Target).NotifyStop();
+        GetImplTarget(&adapter->impl).NotifyStop();
     }
 
     public static uint AdapterAddRef(CFrameFilterAdapter* adapter)
@@ -72,14 +67,12 @@ internal unsafe partial class Module
     [return: MarshalAs(UnmanagedType.U1)]
     public static bool AdapterHasDialog(CFrameFilterAdapter* adapter)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
-        return ((FrameFilterImpl)handle.Target).HasDialog();
+        return GetImplTarget(&adapter->impl).HasDialog();
     }
 
     public static void AdapterGetFilterInfo(CFrameFilterAdapter* adapter, DShowLib.FilterInfo* pInfo)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
-        Type filterType = handle.Target.GetType();
+        Type filterType = GetImplTarget(&adapter->impl).GetType();
         object[] attributes = filterType.GetCustomAttributes(typeof(FilterInfoAttribute), false);
         if (attributes.Length > 0)
         {
@@ -103,14 +96,12 @@ internal unsafe partial class Module
 
     public static void AdapterUnlockParams(CFrameFilterAdapter* adapter)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->paramLock.handle));
-        ((Mutex)handle.Target).ReleaseMutex();
+        GetLockTarget(&adapter->paramLock).ReleaseMutex();
     }
 
     public static int AdapterSetDataParam(CFrameFilterAdapter* adapter, ushort* name, void* pData, uint length)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
-        FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
+        FrameFilterImpl impl = GetImplTarget(&adapter->impl);
         for (int i = 0; i < impl.m_DataParams.Count; i++)
         {
             FrameFilterImpl.DataParamInfo info = impl.m_DataParams[i] as FrameFilterImpl.DataParamInfo;
@@ -131,8 +122,7 @@ internal unsafe partial class Module
 
     public static int AdapterGetDataParamLength(CFrameFilterAdapter* adapter, ushort* name, uint* length)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
-        FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
+        FrameFilterImpl impl = GetImplTarget(&adapter->impl);
         for (int i = 0; i < impl.m_DataParams.Count; i++)
         {
             FrameFilterImpl.DataParamInfo info = impl.m_DataParams[i] as FrameFilterImpl.DataParamInfo;
@@ -148,8 +138,7 @@ internal unsafe partial class Module
 
     public static int AdapterGetDataParam(CFrameFilterAdapter* adapter, ushort* name, void* pData, uint* length)
     {
-        GCHandle handle = GCHandle.FromIntPtr(new IntPtr(adapter->impl.handle));
-        FrameFilterImpl impl = (FrameFilterImpl)handle.Target;
+        FrameFilterImpl impl = GetImplTarget(&adapter->impl);
         for (int i = 0; i < impl.m_DataParams.Count; i++)
         {
             FrameFilterImpl.DataParamInfo info = impl.m_DataParams[i] as FrameFilterImpl.DataParamInfo;
